@@ -25,6 +25,7 @@ namespace FENSAZO
         public static string objdonem;
         public static string ObjectMessage;
         public static bool objbaglanti = false;
+        private static readonly object logLock = new object();
 
         [DllImport("kernel32", EntryPoint = "WritePrivateProfileStringA", CharSet = CharSet.Ansi, ExactSpelling = true, SetLastError = true)]
         public static extern int WritePrivateProfileString([MarshalAs(UnmanagedType.VBByRefStr)] ref string lpApplicationname, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpKeyname, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpString, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpFileName);
@@ -187,7 +188,8 @@ namespace FENSAZO
         {
             string logPath = System.IO.Path.Combine(ApplicationPath(), "ServerError.txt");
             string tarih = DateTime.Now.ToString("yyyy.MM.dd HH:mm:ss");
-            System.IO.File.AppendAllText(logPath, string.Format("[{0}]: {1}{2}", tarih, errortex, "\r\n"));
+            lock (logLock)
+                System.IO.File.AppendAllText(logPath, string.Format("[{0}]: {1}{2}", tarih, errortex, "\r\n"));
         }
 
 

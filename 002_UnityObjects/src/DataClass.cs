@@ -144,5 +144,20 @@ namespace UnityObjects
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[DispId(206)]
 		public virtual extern bool AttachADespatchByFicheNo([In] [MarshalAs(UnmanagedType.BStr)] string dispFicheNo);
+
+		[DispId(0)]
+		public virtual extern DataFields DataFields { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+		[DispId(2)]
+		public virtual extern int ErrorCode { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+
+		[DispId(3)]
+		public virtual extern string ErrorDesc { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+		[DispId(4)]
+		public virtual extern string DBErrorDesc { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+		[DispId(5)]
+		public virtual extern ValidateErrors ValidateErrors { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.Interface)] get; }
 	}
 }

@@ -18,10 +18,12 @@ namespace UnityObjects
         /// <param name="index">index int</param>
         /// <returns>IDepartment</returns>
         [DispId(0)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        [SpecialName]
-        Department get_Item([In] int index);
+        Department this[[In] int index]
+        {
+            [return: MarshalAs(UnmanagedType.Interface)]
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
 
         /// <summary>
         /// NewDepartment

@@ -18,10 +18,12 @@ namespace UnityObjects
         /// <param name="index">index int</param>
         /// <returns>IExtensionField</returns>
         [DispId(0)]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        [SpecialName]
-        ExtensionField get_Item([In] int index);
+        ExtensionField this[[In] int index]
+        {
+            [return: MarshalAs(UnmanagedType.Interface)]
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
 
         /// <summary>
         /// FieldByName

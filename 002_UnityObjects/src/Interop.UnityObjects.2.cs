@@ -16,6 +16,9 @@ namespace UnityObjects {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(6)]
         void InternalLoad([System.Runtime.InteropServices.In()] int FieldInfo);
+        
+        [System.Runtime.InteropServices.DispId(0)]
+        object Value { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] get; }
     }
 
     /// <summary>
@@ -40,13 +43,13 @@ namespace UnityObjects {
         
         /// <summary>
         /// DispId 0 is the COM default member, so late-bound callers can index the collection
-        /// directly. SpecialName keeps get_Item shaped as a property accessor.
+        /// directly, and early-bound callers reach it as the indexed property Item.
         /// </summary>
-        [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(0)]
-        [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
-        [System.Runtime.CompilerServices.SpecialName()]
-        UnityObjects.QueryField get_Item([System.Runtime.InteropServices.In()] int index);
+        UnityObjects.QueryField this[[System.Runtime.InteropServices.In()] int index] {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            get; }
     }
 
     /// <summary>

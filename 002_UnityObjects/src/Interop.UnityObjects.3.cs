@@ -490,5 +490,8 @@ namespace UnityObjects
     [DispId(((int)(231)))]
     [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
     bool OrderShipping([In()] int ordRef, [In()] [MarshalAs(UnmanagedType.BStr)] string ficheNo, [In()] int dateVal, [In()] [MarshalAs(UnmanagedType.BStr)] string doCode, [In()] [MarshalAs(UnmanagedType.BStr)] string speCode, [In()] [MarshalAs(UnmanagedType.BStr)] string cyphCode, [In()] [MarshalAs(UnmanagedType.BStr)] string genExp1, [In()] [MarshalAs(UnmanagedType.BStr)] string genExp2, [In()] [MarshalAs(UnmanagedType.BStr)] string genExp3, [In()] [MarshalAs(UnmanagedType.BStr)] string genExp4, [In()] bool chkRight, [In()] short fcType, [In()] bool opTrans, [In()] [Out()] ref int dispref);
+    
+    [DispId(((int)(8)))]
+    bool Connected { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] get; }
   }
 }

@@ -47,6 +47,10 @@ namespace UnityObjects
         /// </summary>
         [return: MarshalAs(UnmanagedType.BStr)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(13)]
         public virtual extern string GetDateString([In] System.DateTime ADate);
+        [DispId(2)]
+        public virtual extern string Statement { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(3)]
+        public virtual extern QueryFields QueryFields { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
     [ComImport, Guid("A57D4C46-DE7E-4CD5-A6A0-4108F1919658"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
@@ -58,6 +62,8 @@ namespace UnityObjects
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(6)]
         public virtual extern void InternalLoad([In] int FieldInfo);
+        [DispId(0)]
+        public virtual extern object Value { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Struct)] get; }
     }
 
     [ComImport, ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("8CE59C1B-12FD-40C9-B9C5-880A15494FE2")]
@@ -73,12 +79,12 @@ namespace UnityObjects
         [DispId(0x1f8), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void Clear();
         /// <summary>
-        /// SpecialName together with DispId 0 makes get_Item the default member, so late-bound
-        /// callers can index the collection directly. Roles and Terminals use nonzero DispIds for
-        /// get_Item, so for them this shortcut does not apply.
+        /// DispId 0 makes the indexer Item the default member, so late-bound callers can index the
+        /// collection directly. Roles and Terminals use nonzero DispIds for get_Item, so for them
+        /// this shortcut does not apply.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(0)] [return: MarshalAs(UnmanagedType.Interface)]
-        public virtual extern QueryField get_Item([In] int index);
+        [DispId(0)]
+        public virtual extern QueryField this[[In] int index] { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
     [ComImport, Guid("D3770F7D-CE06-4827-8652-C0E9038B1210"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]

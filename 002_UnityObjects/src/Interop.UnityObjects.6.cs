@@ -297,5 +297,7 @@ namespace UnityObjects
         [DispId(0xe7)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern bool OrderShipping([In] int ordRef, [In, MarshalAs(UnmanagedType.BStr)] string ficheNo, [In] int dateVal, [MarshalAs(UnmanagedType.BStr), In] string doCode, [In, MarshalAs(UnmanagedType.BStr)] string speCode, [MarshalAs(UnmanagedType.BStr), In] string cyphCode, [MarshalAs(UnmanagedType.BStr), In] string genExp1, [In, MarshalAs(UnmanagedType.BStr)] string genExp2, [In, MarshalAs(UnmanagedType.BStr)] string genExp3, [In, MarshalAs(UnmanagedType.BStr)] string genExp4, [In] bool chkRight, [In] short fcType, [In] bool opTrans, [In, Out] ref int dispref);
+        [DispId(8)]
+        public virtual extern bool Connected { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] get; }
     }
 }
