@@ -1,4 +1,3 @@
-Imports SolretorCsLibrary
 Imports System.IO
 Imports System.Text
 Imports System.Xml

@@ -7,7 +7,6 @@ Imports SuperWebSocket
 Imports SuperSocket
 Imports Newtonsoft.Json
 Imports Newtonsoft.Json.JsonConvert
-Imports LorlaRo.RstLibrary.RstConsoleModule
 
 
 Partial Public Class LogoManualClass

@@ -5,10 +5,6 @@ Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
 Partial Public Class LogoManualClass
     Implements IDisposable
-    Public Enum GetDataType
-        DatasetXml
-        JSON
-    End Enum
     Function Logomanualmalcikisfisgerial(ByVal arg2 As String, ByVal id As String) As String
 
         ' arg2 needs at least ten "<#>"-separated fields; fields 0 and 5 are not read. This split

@@ -1,4 +1,3 @@
-Imports SolretorCsLibrary
 Imports System.Data.SqlClient
 Imports System.Xml
 Imports Newtonsoft.Json

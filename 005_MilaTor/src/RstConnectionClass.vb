@@ -263,6 +263,7 @@ Public Class RstConnectionClass
             Dim sorgufirmalıdonemlıwiev As String = Split(arg2, "<#>")(8)
             Dim objcekCheckState As String = Split(arg2, "<#>")(9)
             Dim ProgramBilgileriFirma As String = Split(arg2, "<#>")(10)
+            WriteINI("server", "server", server, ApplicationPath() & "\DataFirmaDonem.ini")
             WriteINI("server", "Sqldatabase", Sqldatabase, ApplicationPath() & "\DataFirmaDonem.ini")
             WriteINI("server", "RstSqldatabase", RstSqldatabase, ApplicationPath() & "\DataFirmaDonem.ini")
             WriteINI("server", "SqlKullanıcı", SqlKullanıcı, ApplicationPath() & "\DataFirmaDonem.ini")

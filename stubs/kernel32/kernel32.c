@@ -41,6 +41,30 @@ static char *trim(char *s)
     return s;
 }
 
+/* VB passes a Declare's ByVal strings as VBByRefStr: Mono copies each buffer back into a string
+   of as many UTF-8 bytes as the string had characters, which cuts a Turkish letter in two and
+   throws. Past the call the buffers are not read again, so their first bytes are made whole. */
+static void whole_for_copy_back(const char *text)
+{
+    char *s = (char *)text;
+    size_t chars = 0, pos = 0, len, i;
+    if (!s)
+        return;
+    for (i = 0; s[i]; i++)
+        if (((unsigned char)s[i] & 0xC0) != 0x80)
+            chars++;
+    while (pos < chars) {
+        unsigned char c = (unsigned char)s[pos];
+        len = c < 0x80 ? 1 : c < 0xE0 ? 2 : c < 0xF0 ? 3 : 4;
+        if (pos + len > chars) {
+            for (i = pos; i < chars; i++)
+                s[i] = '?';
+            break;
+        }
+        pos += len;
+    }
+}
+
 /* Reads the whole file; NULL when it does not exist. */
 static char *read_all(const char *path)
 {
@@ -99,6 +123,10 @@ int GetPrivateProfileString(const char *app, const char *key, const char *def, c
     }
     free(text);
     free(path);
+    whole_for_copy_back(app);
+    whole_for_copy_back(key);
+    whole_for_copy_back(def);
+    whole_for_copy_back(file);
     return n;
 }
 
@@ -143,5 +171,9 @@ int WritePrivateProfileStringA(const char *app, const char *key, const char *val
     }
     free(text);
     fclose(f);
+    whole_for_copy_back(app);
+    whole_for_copy_back(key);
+    whole_for_copy_back(value);
+    whole_for_copy_back(file);
     return 1;
 }
