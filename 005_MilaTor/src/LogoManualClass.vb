@@ -53,12 +53,12 @@ Partial Public Class LogoManualClass
 
             Else
                 ErrorString = "error"
-                ReceivedData = System.Text.Encoding.UTF8.GetBytes("error")
+                ReceivedData = CompressString("error")
                 Return "error"
             End If
         Catch
             ErrorString = "error"
-            ReceivedData = System.Text.Encoding.UTF8.GetBytes(Err.Description)
+            ReceivedData = CompressString(Err.Description)
             Log_SqlControl(Err.Description)
             Return "error"
         End Try
@@ -86,7 +86,7 @@ Partial Public Class LogoManualClass
             Catch
                 ErrorString = "error"
 
-                ReceivedData = System.Text.Encoding.UTF8.GetBytes("SQLToGetDataSetXmlString: " & Err.Description)
+                ReceivedData = CompressString("SQLToGetDataSetXmlString: " & Err.Description)
                 Log_SqlControl(Err.Description)
                 sqlConnec.Close()
                 Return "error"

@@ -92,7 +92,7 @@ namespace TdsStandIn
         {
             if (word == "SELECT")
                 return !(last == "UNION" || last == "ALL" || last == "EXCEPT" || last == "INTERSECT" || last == "AS" || last == "(")
-                    && !(first == "INSERT" && !Regex.IsMatch(statement, @"\bVALUES\b", RegexOptions.IgnoreCase));
+                    && !(first == "INSERT" && !Regex.IsMatch(statement, @"\bVALUES\b", RegexOptions.IgnoreCase | RegexOptions.CultureInvariant));
             if (word == "SET")
                 return first != "UPDATE";
             if (word == "INSERT" || word == "UPDATE" || word == "DELETE")
@@ -138,12 +138,12 @@ namespace TdsStandIn
                     continue;
                 }
                 text = Regex.Replace(text, @"(?<![A-Za-z0-9_])N$", "");
-                text = Regex.Replace(text, @"\bWITH\s*\(\s*NOLOCK\s*\)", "", RegexOptions.IgnoreCase);
-                text = Regex.Replace(text, @"\bISNULL\s*\(", "IFNULL(", RegexOptions.IgnoreCase);
-                text = Regex.Replace(text, @"\bSCOPE_IDENTITY\s*\(\s*\)", "last_insert_rowid()", RegexOptions.IgnoreCase);
-                text = Regex.Replace(text, @"\b(?:BIG)?INT\s+IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)(?:\s+NOT\s+NULL)?(?:\s+PRIMARY\s+KEY)?", "INTEGER PRIMARY KEY AUTOINCREMENT", RegexOptions.IgnoreCase);
+                text = Regex.Replace(text, @"\bWITH\s*\(\s*NOLOCK\s*\)", "", RegexOptions.IgnoreCase | RegexOptions.CultureInvariant);
+                text = Regex.Replace(text, @"\bISNULL\s*\(", "IFNULL(", RegexOptions.IgnoreCase | RegexOptions.CultureInvariant);
+                text = Regex.Replace(text, @"\bSCOPE_IDENTITY\s*\(\s*\)", "last_insert_rowid()", RegexOptions.IgnoreCase | RegexOptions.CultureInvariant);
+                text = Regex.Replace(text, @"\b(?:BIG)?INT\s+IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)(?:\s+NOT\s+NULL)?(?:\s+PRIMARY\s+KEY)?", "INTEGER PRIMARY KEY AUTOINCREMENT", RegexOptions.IgnoreCase | RegexOptions.CultureInvariant);
                 text = Regex.Replace(text, @"(\[[^\]]+\]|[A-Za-z_][A-Za-z_0-9]*)\s*\.\s*(?:dbo\s*)?\.\s*(?=[\[A-Za-z_])",
-                    m => attach(m.Groups[1].Value.Trim('[', ']')) + ".", RegexOptions.IgnoreCase);
+                    m => attach(m.Groups[1].Value.Trim('[', ']')) + ".", RegexOptions.IgnoreCase | RegexOptions.CultureInvariant);
                 result.Append(text);
             }
             return result.ToString();

@@ -88,6 +88,9 @@ namespace TdsStandIn
             attached.Clear();
             db = new SqliteConnection("Data Source=" + FileOf(database));
             db.Open();
+            // SQLite attaches no database inside a transaction: those there are, at once.
+            foreach (string file in Directory.GetFiles(folder, "*.db"))
+                Attach(Path.GetFileNameWithoutExtension(file));
         }
 
         private string FileOf(string name) => Path.Combine(folder, name.ToLowerInvariant() + ".db");

@@ -32,7 +32,7 @@ Public Module Servers
         Sql = New TdsStandIn.TdsServer(FreePort(), Path.Combine(Path.GetTempPath(), "tds-" & Guid.NewGuid().ToString("N")))
         Sql.Start()
         Dim standIn = Path.Combine(Folder, "LogoStandIn.xml")
-        File.WriteAllText(standIn, File.ReadAllText(standIn).Replace("127.0.0.1,14330", "127.0.0.1," & Sql.Port))
+        File.WriteAllText(standIn, Text.RegularExpressions.Regex.Replace(File.ReadAllText(standIn), "127\.0\.0\.1,\d+", "127.0.0.1," & Sql.Port))
         Sql.RunScript("LOGODB", "CREATE TABLE LG_001_01_SLTRANS (LOGICALREF INTEGER PRIMARY KEY, STFICHEREF INT, INSLTRANSREF INT)")
         MilaTorPort = FreePort()
         WriteLobject("1234")
@@ -153,6 +153,68 @@ Public Class MilaTorTests
             Assert.Equal("2", json("ProgramBilgileriFirma").ToString)
             Assert.Equal("1", json("objfirma").ToString)
             Assert.Contains("""SqlSifre"": ""***""", File.ReadAllText(Path.Combine(Servers.Folder, "Log_SqlControl.txt")))
+        End Using
+    End Sub
+End Class
+
+''' <summary>MilaTor's SQL jobs on tables of the SQL Server stand-in.</summary>
+Public Class MilaTorSqlTests
+
+    Private Shared Function Server() As String
+        Servers.Start()
+        Servers.Sql.RunScript("MOBIL", "CREATE TABLE IF NOT EXISTS FIS (ID INT IDENTITY(1,1) PRIMARY KEY, NO NVARCHAR(20) NOT NULL, TARIH DATETIME, TUTAR FLOAT)")
+        Return "<#>127.0.0.1," & Servers.Sql.Port & "<#>MOBIL<#>sa<#>sa<#>"
+    End Function
+
+    <Fact>
+    Public Sub DataSetXmlHoldsOneNamedTablePerQuery()
+        Using client As New MilaTorClient
+            Dim login = Server()
+            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO, TARIH, TUTAR) VALUES ('X1', '15-03-2026', 2.5)", False)
+            Dim reply = client.Send("SQLToGetDataSetXmlString|" & login & "||", "<#>SELECT NO, TUTAR FROM FIS WHERE NO='X1'<#>FISLER<#><-><#>SELECT COUNT(*) AS ADET FROM FIS WITH(NOLOCK)<#>SAYI<#>")
+            Assert.Equal("ok", reply(0))
+            Assert.Contains("<FISLER>" & vbLf & "    <NO>X1</NO>" & vbLf & "    <TUTAR>2.5</TUTAR>" & vbLf & "  </FISLER>", reply(1).Replace(vbCrLf, vbLf))
+            Assert.Contains("<SAYI>", reply(1))
+            Assert.Equal("error", client.Send("SQLToGetDataSetXmlString|" & login & "||", "<#>SELECT * FROM YOK<#>T<#>")(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JsonStringHoldsTheSameData()
+        Using client As New MilaTorClient
+            Dim login = Server()
+            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO, TUTAR) VALUES ('J1', 7)", False)
+            Dim json = Newtonsoft.Json.Linq.JObject.Parse(client.Send("SQLToGetJSONString|" & login & "||", "<#>SELECT NO, TUTAR FROM FIS WHERE NO='J1'<#>FISLER<#>")(1))
+            Assert.Equal("7", json("DATA")("FISLER")("TUTAR").ToString)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MobilGetDataGivesTableArraysAndRefusesAnEmptyQuery()
+        Using client As New MilaTorClient
+            Dim login = Server()
+            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO, TARIH) VALUES ('M1', '01-02-2026')", False)
+            Dim reply = client.Send("MobilSQLToGetData|" & login & "|", "SELECT NO, TARIH FROM MOBIL..FIS WHERE NO='M1'", False)
+            Dim json = Newtonsoft.Json.Linq.JObject.Parse(reply(1))
+            Assert.Equal("M1", json("DATA")("Table")(0)("NO").ToString)
+            Assert.StartsWith("2026-02-01T00:00:00", json("DATA")("Table")(0)("TARIH").ToString(Newtonsoft.Json.Formatting.None).Trim(""""c))
+            Assert.Equal({"error", ""}, client.Send("MobilSQLToGetData|" & login & "|", "", False))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MobilSaveDataCommitsOrRollsBack()
+        Using client As New MilaTorClient
+            Dim login = Server()
+            Dim saved = client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO) VALUES ('S1') SELECT SCOPE_IDENTITY() AS FISID", False)
+            Assert.Equal("ok", saved(0))
+            Assert.Matches("^\d+$", saved(1))
+            Dim failed = client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO) VALUES ('S2') INSERT INTO MOBIL..FIS (NO) VALUES (NULL)", False)
+            Assert.Equal("error", failed(0))
+            Assert.Contains("NOT NULL", failed(1))
+            Dim rows = client.Send("MobilSQLToGetData|" & login & "|", "SELECT ID FROM MOBIL..FIS WHERE NO IN ('S1','S2')", False)(1)
+            Assert.Contains("""ID"":""" & saved(1) & """", rows)
+            Assert.DoesNotContain("S2", rows)
         End Using
     End Sub
 End Class
