@@ -183,8 +183,8 @@ Partial Public Class ControlClass
         Return True
     End Function
 
-    Public Function DataFirmaDonemWrite(server As String, Sqldatabase As String, SolretorSqldatabase As String, SqlKullanıcı As String, SqlSifre As String, sorgufirmalı As String, sorgufirmalıdonemlı As String, sorgufirmalıdonemlıwiev As String) As Boolean
-        Dim gidecekJSON = "<#>" & server & "<#>" & Sqldatabase & "<#>" & SolretorSqldatabase & "<#>" & SqlKullanıcı & "<#>" & SqlSifre & "<#>" & sorgufirmalı & "<#>" & sorgufirmalıdonemlı & "<#>" & sorgufirmalıdonemlıwiev & "<#>"
+    Public Function DataFirmaDonemWrite(server As String, Sqldatabase As String, SolretorSqldatabase As String, SqlKullanıcı As String, SqlSifre As String, sorgufirmalı As String, sorgufirmalıdonemlı As String, sorgufirmalıdonemlıwiev As String, Optional objcekCheckState As String = "", Optional ProgramBilgileriFirma As String = "") As Boolean
+        Dim gidecekJSON = "<#>" & server & "<#>" & Sqldatabase & "<#>" & SolretorSqldatabase & "<#>" & SqlKullanıcı & "<#>" & SqlSifre & "<#>" & sorgufirmalı & "<#>" & sorgufirmalıdonemlı & "<#>" & sorgufirmalıdonemlıwiev & "<#>" & objcekCheckState & "<#>" & ProgramBilgileriFirma & "<#>"
         ErrorString = ""
         waitsleep = True
         scClient.Send("DataFirmaDonemWrite|" & gidecekJSON & "||")
