@@ -1,6 +1,6 @@
 // Start of the SQL Server stand-in (see TdsServer.cs) for a run by hand:
 //   mono TdsServer.exe PORT DATAFOLDER [DATABASE SCRIPT.sql ...]
-// runs each script on its database, then answers on 127.0.0.1:PORT until stopped.
+// runs each script on its database when that database is new, then answers on 127.0.0.1:PORT.
 using System;
 using System.IO;
 using System.Threading;
@@ -13,7 +13,8 @@ namespace TdsStandIn
         {
             var server = new TdsServer(int.Parse(args[0]), args[1]);
             for (int i = 2; i + 1 < args.Length; i += 2)
-                server.RunScript(args[i], File.ReadAllText(args[i + 1]));
+                if (!File.Exists(Path.Combine(args[1], args[i].ToLowerInvariant() + ".db")))
+                    server.RunScript(args[i], File.ReadAllText(args[i + 1]));
             server.Start();
             Console.WriteLine("SQL Server stand-in on 127.0.0.1:" + server.Port + ", data in " + Path.GetFullPath(args[1]));
             Thread.Sleep(Timeout.Infinite);

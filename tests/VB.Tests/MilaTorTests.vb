@@ -33,7 +33,8 @@ Public Module Servers
         Sql.Start()
         Dim standIn = Path.Combine(Folder, "LogoStandIn.xml")
         File.WriteAllText(standIn, Text.RegularExpressions.Regex.Replace(File.ReadAllText(standIn), "127\.0\.0\.1,\d+", "127.0.0.1," & Sql.Port))
-        Sql.RunScript("LOGODB", "CREATE TABLE LG_001_01_SLTRANS (LOGICALREF INTEGER PRIMARY KEY, STFICHEREF INT, INSLTRANSREF INT)")
+        Sql.RunScript("LOGODB", File.ReadAllText(Path.Combine(Folder, "LogoTables.sql")))
+        Sql.RunScript("MOBIL", File.ReadAllText(Path.Combine(Folder, "MobilStaging.sql")))
         MilaTorPort = FreePort()
         WriteLobject("1234")
         Dim server As New MilaTor.RstConnectionClass
@@ -122,7 +123,7 @@ Public Class MilaTorTests
         Using client As New MilaTorClient
             client.Send("LogoObject|8||", "")
             Dim reference = NewSlip(client)
-            Servers.Sql.RunScript("LOGODB", "INSERT INTO LG_001_01_SLTRANS VALUES (" & reference & "00, " & reference & ", 0) INSERT INTO LG_001_01_SLTRANS VALUES (" & reference & "01, 0, " & reference & "00)")
+            Servers.Sql.RunScript("LOGODB", "INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "00, " & reference & ", 0) INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "01, 0, " & reference & "00)")
             Assert.Equal({"error", "Fişte Sevk Edilmiş Seri/Lot ve Stok Yeri Bilgisi Olan Malzemeler var."}, client.Send("LogoObject|10|1|", reference))
         End Using
     End Sub
@@ -162,15 +163,15 @@ Public Class MilaTorSqlTests
 
     Private Shared Function Server() As String
         Servers.Start()
-        Servers.Sql.RunScript("MOBIL", "CREATE TABLE IF NOT EXISTS FIS (ID INT IDENTITY(1,1) PRIMARY KEY, NO NVARCHAR(20) NOT NULL, TARIH DATETIME, TUTAR FLOAT)")
-        Return "<#>127.0.0.1," & Servers.Sql.Port & "<#>MOBIL<#>sa<#>sa<#>"
+        Servers.Sql.RunScript("SQLJOBS", "CREATE TABLE IF NOT EXISTS FIS (ID INT IDENTITY(1,1) PRIMARY KEY, NO NVARCHAR(20) NOT NULL, TARIH DATETIME, TUTAR FLOAT)")
+        Return "<#>127.0.0.1," & Servers.Sql.Port & "<#>SQLJOBS<#>sa<#>sa<#>"
     End Function
 
     <Fact>
     Public Sub DataSetXmlHoldsOneNamedTablePerQuery()
         Using client As New MilaTorClient
             Dim login = Server()
-            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO, TARIH, TUTAR) VALUES ('X1', '15-03-2026', 2.5)", False)
+            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO SQLJOBS..FIS (NO, TARIH, TUTAR) VALUES ('X1', '15-03-2026', 2.5)", False)
             Dim reply = client.Send("SQLToGetDataSetXmlString|" & login & "||", "<#>SELECT NO, TUTAR FROM FIS WHERE NO='X1'<#>FISLER<#><-><#>SELECT COUNT(*) AS ADET FROM FIS WITH(NOLOCK)<#>SAYI<#>")
             Assert.Equal("ok", reply(0))
             Assert.Contains("<FISLER>" & vbLf & "    <NO>X1</NO>" & vbLf & "    <TUTAR>2.5</TUTAR>" & vbLf & "  </FISLER>", reply(1).Replace(vbCrLf, vbLf))
@@ -183,7 +184,7 @@ Public Class MilaTorSqlTests
     Public Sub JsonStringHoldsTheSameData()
         Using client As New MilaTorClient
             Dim login = Server()
-            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO, TUTAR) VALUES ('J1', 7)", False)
+            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO SQLJOBS..FIS (NO, TUTAR) VALUES ('J1', 7)", False)
             Dim json = Newtonsoft.Json.Linq.JObject.Parse(client.Send("SQLToGetJSONString|" & login & "||", "<#>SELECT NO, TUTAR FROM FIS WHERE NO='J1'<#>FISLER<#>")(1))
             Assert.Equal("7", json("DATA")("FISLER")("TUTAR").ToString)
         End Using
@@ -193,8 +194,8 @@ Public Class MilaTorSqlTests
     Public Sub MobilGetDataGivesTableArraysAndRefusesAnEmptyQuery()
         Using client As New MilaTorClient
             Dim login = Server()
-            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO, TARIH) VALUES ('M1', '01-02-2026')", False)
-            Dim reply = client.Send("MobilSQLToGetData|" & login & "|", "SELECT NO, TARIH FROM MOBIL..FIS WHERE NO='M1'", False)
+            client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO SQLJOBS..FIS (NO, TARIH) VALUES ('M1', '01-02-2026')", False)
+            Dim reply = client.Send("MobilSQLToGetData|" & login & "|", "SELECT NO, TARIH FROM SQLJOBS..FIS WHERE NO='M1'", False)
             Dim json = Newtonsoft.Json.Linq.JObject.Parse(reply(1))
             Assert.Equal("M1", json("DATA")("Table")(0)("NO").ToString)
             Assert.StartsWith("2026-02-01T00:00:00", json("DATA")("Table")(0)("TARIH").ToString(Newtonsoft.Json.Formatting.None).Trim(""""c))
@@ -206,13 +207,13 @@ Public Class MilaTorSqlTests
     Public Sub MobilSaveDataCommitsOrRollsBack()
         Using client As New MilaTorClient
             Dim login = Server()
-            Dim saved = client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO) VALUES ('S1') SELECT SCOPE_IDENTITY() AS FISID", False)
+            Dim saved = client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO SQLJOBS..FIS (NO) VALUES ('S1') SELECT SCOPE_IDENTITY() AS FISID", False)
             Assert.Equal("ok", saved(0))
             Assert.Matches("^\d+$", saved(1))
-            Dim failed = client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO MOBIL..FIS (NO) VALUES ('S2') INSERT INTO MOBIL..FIS (NO) VALUES (NULL)", False)
+            Dim failed = client.Send("MobilSQLToSaveData|" & login & "|", "INSERT INTO SQLJOBS..FIS (NO) VALUES ('S2') INSERT INTO SQLJOBS..FIS (NO) VALUES (NULL)", False)
             Assert.Equal("error", failed(0))
             Assert.Contains("NOT NULL", failed(1))
-            Dim rows = client.Send("MobilSQLToGetData|" & login & "|", "SELECT ID FROM MOBIL..FIS WHERE NO IN ('S1','S2')", False)(1)
+            Dim rows = client.Send("MobilSQLToGetData|" & login & "|", "SELECT ID FROM SQLJOBS..FIS WHERE NO IN ('S1','S2')", False)(1)
             Assert.Contains("""ID"":""" & saved(1) & """", rows)
             Assert.DoesNotContain("S2", rows)
         End Using
