@@ -95,9 +95,7 @@ namespace TdsStandIn
                     && !(first == "INSERT" && !Regex.IsMatch(statement, @"\bVALUES\b", RegexOptions.IgnoreCase | RegexOptions.CultureInvariant));
             if (word == "SET")
                 return first != "UPDATE";
-            if (word == "INSERT" || word == "UPDATE" || word == "DELETE")
-                return true;
-            return !(first == "BEGIN" || first == "COMMIT" || first == "ROLLBACK") || word != "TRANSACTION";
+            return true;
         }
 
         private static void Add(List<string> statements, StringBuilder current)

@@ -54,8 +54,7 @@ namespace TdsStandIn
             var inner = new TdsWriter();
             body(inner);
             Byte(token);
-            if (token != 0x79 && token != 0xFE)
-                UShort((int)inner.Length);
+            UShort((int)inner.Length);
             Bytes(inner.ToArray());
         }
 

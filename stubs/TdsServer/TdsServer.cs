@@ -119,8 +119,6 @@ namespace TdsStandIn
                             case 0x10: Login(message, reply); break;
                             case 0x01: Batch(message, reply); break;
                             case 0x03: Rpc(message, reply); break;
-                            case 0x0E: reply.Done(0, 0); break;
-                            case 0x06: reply.Done(0x20, 0); break;
                             default: return;
                         }
                         WriteMessage(stream, reply.ToArray());
@@ -279,8 +277,12 @@ namespace TdsStandIn
             }
             if (rpc)
             {
-                reply.Token(0x79, w => w.Int(0));
-                reply.Token(0xFE, w => { w.UShort(0); w.UShort(0); w.Long(0); });
+                reply.Byte(0x79);
+                reply.Int(0);
+                reply.Byte(0xFE);
+                reply.UShort(0);
+                reply.UShort(0);
+                reply.Long(0);
             }
             else if (reply.Length == 0)
                 reply.Done(0, 0);
