@@ -70,9 +70,9 @@ namespace FENSAZO
             ClientName = client.Client.RemoteEndPoint.ToString().Remove(client.Client.RemoteEndPoint.ToString().LastIndexOf(":")) + " - " + str;
             cli = client;
             byte[] buffer = new byte[4097];
-            cli.GetStream().BeginRead(buffer, 0, buffer.Length, OnReadCompleted, buffer);
             cli.ReceiveBufferSize = 4096;
             cli.SendBufferSize = 4096;
+            cli.GetStream().BeginRead(buffer, 0, buffer.Length, OnReadCompleted, buffer);
         }
 
         public void senddata(string message)

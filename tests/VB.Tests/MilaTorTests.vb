@@ -125,6 +125,8 @@ Public Class MilaTorTests
             Dim reference = NewSlip(client)
             Servers.Sql.RunScript("LOGODB", "INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "00, " & reference & ", 0) INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "01, 0, " & reference & "00)")
             Assert.Equal({"error", "Fişte Sevk Edilmiş Seri/Lot ve Stok Yeri Bilgisi Olan Malzemeler var."}, client.Send("LogoObject|10|1|", reference))
+            Servers.Sql.RunScript("LOGODB", "DELETE FROM LG_001_01_SLTRANS WHERE STFICHEREF=" & reference & " OR INSLTRANSREF=" & reference & "00")
+            Assert.Equal({"ok", ""}, client.Send("LogoObject|10|1|", reference))
         End Using
     End Sub
 

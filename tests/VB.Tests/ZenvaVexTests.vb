@@ -10,6 +10,14 @@ Public Class ZenvaVexTests
         Return client
     End Function
 
+    ''' <summary>The events are raised on the socket's thread, the last after Connection returns.</summary>
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim waited = Stopwatch.StartNew()
+        Do While Not condition() AndAlso waited.ElapsedMilliseconds < 10000
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
     Private Shared Function Text(data As Byte()) As String
         Return Encoding.UTF8.GetString(data)
     End Function
@@ -23,14 +31,12 @@ Public Class ZenvaVexTests
         AddHandler client.ConnectionError, Sub(message) events.Add("error")
         client.Connection("127.0.0.1", Servers.MilaTorPort)
         client.Close()
-        Dim waited = Stopwatch.StartNew()
-        Do While Not events.Contains("close") AndAlso waited.ElapsedMilliseconds < 10000
-            Threading.Thread.Sleep(50)
-        Loop
+        WaitFor(Function() events.Contains("close"))
         Assert.Equal({"open", "close"}, events)
         Dim nowhere As New ControlClass, errors As New List(Of String)
         AddHandler nowhere.ConnectionError, Sub(message) errors.Add(message)
         nowhere.Connection("127.0.0.1", Servers.FreePort())
+        WaitFor(Function() errors.Count > 0)
         Assert.NotEmpty(errors)
         Assert.False(nowhere.GetConnection)
     End Sub
