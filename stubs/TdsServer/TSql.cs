@@ -1,12 +1,14 @@
 // The T-SQL the project sends, turned into SQLite for the SQL Server stand-in (see TdsServer.cs):
 // statements split as SQL Server splits a batch, Db..Table names, WITH(NOLOCK), ISNULL,
-// SCOPE_IDENTITY(), IDENTITY columns, SET DATEFORMAT dmy and the transaction statements.
+// SCOPE_IDENTITY(), IDENTITY columns, SET DATEFORMAT dmy and the transaction statements; REPLACE
+// turns a float into text as SQL Server does.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.Linq;
 using System.Text;
 using System.Text.RegularExpressions;
+using Mono.Data.Sqlite;
 
 namespace TdsStandIn
 {
@@ -173,6 +175,25 @@ namespace TdsStandIn
             if (value is string text && dayFirst)
                 return IsoDate(text) ?? text;
             return value ?? DBNull.Value;
+        }
+
+        /// <summary>
+        /// REPLACE as SQL Server runs it: a float first becomes text as CONVERT(varchar, float) makes
+        /// it, six significant digits at most and a three-digit exponent (3 gives '3', 1234567 '1.23457e+006').
+        /// </summary>
+        [SqliteFunction(Name = "REPLACE", Arguments = 3, FuncType = FunctionType.Scalar)]
+        public class Replace : SqliteFunction
+        {
+            public override object Invoke(object[] args)
+            {
+                if (args.Any(arg => arg is DBNull))
+                    return DBNull.Value;
+                string text = args[0] is double number ? number.ToString("G6", CultureInfo.InvariantCulture) : Convert.ToString(args[0], CultureInfo.InvariantCulture);
+                if (args[0] is double)
+                    text = Regex.Replace(text, @"E([+-])(\d+)$", m => "e" + m.Groups[1].Value + m.Groups[2].Value.PadLeft(3, '0'));
+                string find = Convert.ToString(args[1], CultureInfo.InvariantCulture);
+                return find == "" ? text : text.Replace(find, Convert.ToString(args[2], CultureInfo.InvariantCulture));
+            }
         }
     }
 }

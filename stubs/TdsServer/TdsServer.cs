@@ -20,6 +20,8 @@ namespace TdsStandIn
         private readonly TcpListener listener;
         private readonly string folder;
 
+        static TdsServer() => SqliteFunction.RegisterFunction(typeof(TSql.Replace));
+
         public TdsServer(int port, string folder)
         {
             this.folder = Path.GetFullPath(folder);

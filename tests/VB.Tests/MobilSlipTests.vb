@@ -67,11 +67,12 @@ Public Class MobilSlipTests
 
     <Fact>
     Public Sub DepoSlipIsWrittenIntoTheLogoTablesAndTakenBack()
-        Dim id = DepoSlip(2, 1)
+        Dim id = DepoSlip(3, 1)
         Assert.Equal({"ok", ""}, Operation("depologoisle", "0", id))
         Dim lfref = Text.RegularExpressions.Regex.Match(Query("SELECT ONAY, LFREF FROM MOBIL..DEPOTRANSFIS WHERE ID=" & id), """ONAY"":""5"",""LFREF"":""(\d+)""").Groups(1).Value
         Assert.Contains("""N"":""1""", Logo("STFICHE", lfref))
         Assert.Contains("""N"":""4""", Logo("STLINE", lfref))
+        Assert.Equal("{""DATA"":{""Table"":[{""MIKTAR"":""1""},{""MIKTAR"":""1""},{""MIKTAR"":""3""},{""MIKTAR"":""3""}]}}", Query("SELECT MIKTAR FROM LOGOMANUAL..LG_001_01_STLINE WHERE STFICHEREF=" & lfref & " ORDER BY MIKTAR"))
         Assert.Contains("""N"":""2""", Logo("SLTRANS", lfref))
         Assert.Equal({"ok", ""}, Operation("depologogerial", "0", id))
         Assert.Contains("""N"":""0""", Logo("STFICHE", lfref) & Logo("STLINE", lfref))
