@@ -1,6 +1,6 @@
 ''' <summary>
-''' ZenvaVexExample IP PORT SQLSERVER DATABASE USER PASSWORD QUERY: asks a running MilaTor whether
-''' its Logo session is connected, runs the query through it and prints what comes back.
+''' ZenvaVexExample IP PORT SQLSERVER DATABASE USER PASSWORD QUERY: has a running MilaTor connect its
+''' Logo session, asks whether it is connected, runs the query through it and prints what comes back.
 ''' </summary>
 Module Program
     Sub Main(args As String())
@@ -8,6 +8,7 @@ Module Program
         AddHandler client.ConnectionError, Sub(message) Console.WriteLine("Connection error: " & message)
         client.Connection(args(0), args(1))
 
+        client.LogoObjectControl(ZenvaVex.ControlClass.LogoObjectControlType.LogoObject_SetConnection, ZenvaVex.ControlClass.ObjectDataObjectType.Tanımsız, New Byte() {})
         Dim connected = client.LogoObjectControl(ZenvaVex.ControlClass.LogoObjectControlType.LogoObject_GetConnection, ZenvaVex.ControlClass.ObjectDataObjectType.Tanımsız, New Byte() {})
         Console.WriteLine("Logo connection: " & If(connected, "ok", client.ErrorString))
 

@@ -107,8 +107,8 @@ namespace CSharp.Tests
         [Fact]
         public void SatirFiyatAlGivesTheHeldPriceAndZeroForABadDate()
         {
-            Assert.Equal("SATIRFIYATALOK|12,5", service.Send("SATIRFIYATAL|1-15.03.2026-0-2-1-1-0"));
-            Assert.Equal("SATIRFIYATALOK|0", service.Send("SATIRFIYATAL|1-31.02.2026-0-2-1-1-0"));
+            Assert.Equal("SATIRFIYATALOK|12,5", service.Send("SATIRFIYATAL|1-15.03.2026-0-8-1-1-0"));
+            Assert.Equal("SATIRFIYATALOK|0", service.Send("SATIRFIYATAL|1-31.02.2026-0-8-1-1-0"));
         }
 
         [Fact]

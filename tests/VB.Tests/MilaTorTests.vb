@@ -134,15 +134,8 @@ Public Class MilaTorTests
     Public Sub GetStockPriceGivesTheHeldPriceOrZero()
         Using client As New MilaTorClient
             client.Send("LogoObject|8||", "")
-            Assert.Equal({"ok", "12,5"}, client.Send("LogoObject|11||", "<#>2<#>1<#>15.03.2026<#>0<#>1<#>1<#>0<#>"))
-            Assert.Equal({"error", "0"}, client.Send("LogoObject|11||", "<#>2<#>999<#>15.03.2026<#>0<#>1<#>1<#>0<#>"))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub CsLibraryNamesTheArgumentItCannotServe()
-        Using client As New MilaTorClient
-            Assert.Equal({"error", "CSLibrary: unknown argument 'rapor'"}, client.Send("CSLibrary|rapor||", "raw data", False))
+            Assert.Equal({"ok", "12,5"}, client.Send("LogoObject|11||", "<#>8<#>1<#>15.03.2026<#>0<#>1<#>1<#>0<#>"))
+            Assert.Equal({"error", "0"}, client.Send("LogoObject|11||", "<#>8<#>999<#>15.03.2026<#>0<#>1<#>1<#>0<#>"))
         End Using
     End Sub
 

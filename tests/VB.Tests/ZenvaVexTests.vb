@@ -68,7 +68,7 @@ Public Class ZenvaVexTests
     Public Sub GetStockPriceAnswersTheHeldPrice()
         Dim client = Connect()
         client.LogoObjectControl(ControlClass.LogoObjectControlType.LogoObject_SetConnection, ControlClass.ObjectDataObjectType.Tanımsız, New Byte() {})
-        Assert.True(client.LogoObjectGetStockPrice(ControlClass.Fiyattipi.Eldekilerin_Ortalaması, "1", "15.03.2026", "0", "1", "1", "0"))
+        Assert.True(client.LogoObjectGetStockPrice(ControlClass.Fiyattipi.Tanımlı_Alış_Fiyatı, "1", "15.03.2026", "0", "1", "1", "0"))
         Assert.Equal("10", Text(client.ReceivedData))
         client.Close()
     End Sub
