@@ -188,9 +188,9 @@ namespace TdsStandIn
             {
                 if (args.Any(arg => arg is DBNull))
                     return DBNull.Value;
-                string text = args[0] is double number ? number.ToString("G6", CultureInfo.InvariantCulture) : Convert.ToString(args[0], CultureInfo.InvariantCulture);
-                if (args[0] is double)
-                    text = Regex.Replace(text, @"E([+-])(\d+)$", m => "e" + m.Groups[1].Value + m.Groups[2].Value.PadLeft(3, '0'));
+                string text = args[0] is double number
+                    ? Regex.Replace(number.ToString("G6", CultureInfo.InvariantCulture), @"E([+-])(\d+)$", m => "e" + m.Groups[1].Value + m.Groups[2].Value.PadLeft(3, '0'))
+                    : Convert.ToString(args[0], CultureInfo.InvariantCulture);
                 string find = Convert.ToString(args[1], CultureInfo.InvariantCulture);
                 return find == "" ? text : text.Replace(find, Convert.ToString(args[2], CultureInfo.InvariantCulture));
             }
