@@ -14,22 +14,18 @@ namespace UnityObjects
         [DispId(1), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         [return: MarshalAs(UnmanagedType.Struct)]
         object ValueOf([MarshalAs(UnmanagedType.BStr), In] string text);
-        /// <summary>
-        /// Declared void, so this call gives back no result, unlike Max and MinFloat.
-        /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(2)]
-        void Min([In] int a, [In] int b);
+        [return: MarshalAs(UnmanagedType.Struct)]
+        object Min([In] int a, [In] int b);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(3)]
         [return: MarshalAs(UnmanagedType.Struct)]
         object Max([In] int a, [In] int b);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(4)]
         [return: MarshalAs(UnmanagedType.Struct)]
         object MinFloat([In] double a, [In] double b);
-        /// <summary>
-        /// Also declared void, so no result is returned here.
-        /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(5)]
-        void MaxFloat([In] double a, [In] double b);
+        [return: MarshalAs(UnmanagedType.Struct)]
+        object MaxFloat([In] double a, [In] double b);
         /// <summary>
         /// The value is passed by reference as a VARIANT, so the rounded result replaces the
         /// caller's object in place.

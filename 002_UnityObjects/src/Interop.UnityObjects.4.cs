@@ -288,13 +288,10 @@ namespace UnityObjects {
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
         public virtual extern object ValueOf([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string text);
         
-        /// <summary>
-        /// Unlike Max and MinFloat, this member is declared void, so a .NET caller gets no value
-        /// back from it.
-        /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(2)]
-        public virtual extern void Min([System.Runtime.InteropServices.InAttribute()] int a, [System.Runtime.InteropServices.InAttribute()] int b);
+        [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
+        public virtual extern object Min([System.Runtime.InteropServices.InAttribute()] int a, [System.Runtime.InteropServices.InAttribute()] int b);
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(3)]
@@ -306,12 +303,10 @@ namespace UnityObjects {
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
         public virtual extern object MinFloat([System.Runtime.InteropServices.InAttribute()] double a, [System.Runtime.InteropServices.InAttribute()] double b);
         
-        /// <summary>
-        /// Declared void like Min, so no result reaches the caller.
-        /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(5)]
-        public virtual extern void MaxFloat([System.Runtime.InteropServices.InAttribute()] double a, [System.Runtime.InteropServices.InAttribute()] double b);
+        [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
+        public virtual extern object MaxFloat([System.Runtime.InteropServices.InAttribute()] double a, [System.Runtime.InteropServices.InAttribute()] double b);
         
         /// <summary>
         /// The argument is marshalled as a VARIANT in both directions, so the result comes back
