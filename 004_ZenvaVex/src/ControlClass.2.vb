@@ -28,7 +28,7 @@ Partial Public Class ControlClass
         Catch
             Return False
         End Try
-        Return True
+        Return scClient.State = WebSocketState.Open
     End Function
 
     Public Sub Close()
