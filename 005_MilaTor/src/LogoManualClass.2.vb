@@ -22,7 +22,7 @@ Partial Public Class LogoManualClass
         Dim LogoClassName As String = Split(arg2, "<#>")(8)
         Dim SqlKodPage As String = Split(arg2, "<#>")(9)
         Dim SqlCon As New SqlCommand
-        Dim ConManuel As New SqlConnection
+        Using ConManuel As New SqlConnection
         Dim CmdManuel As New SqlCommand
         Dim MyReader As SqlDataReader
         Try
@@ -216,7 +216,7 @@ Partial Public Class LogoManualClass
             xmlWriter.WriteElementString("DEST_COST_GRP", CType(Split(GAmbar, ",")(0), Int32))
             xmlWriter.WriteElementString("DEST_DIVISION_NR", CType(Split(GisYeri, ",")(0), Int32))
             ' Footnotes are cut to at most 50 characters.
-            xmlWriter.WriteElementString("FOOTNOTE1", sqltirnak(Mid(ACK, 1, 50)))
+            xmlWriter.WriteElementString("FOOTNOTE1", Mid(ACK, 1, 50))
             xmlWriter.WriteElementString("FOOTNOTE2", Mid(TED, 1, 50))
             xmlWriter.WriteElementString("FOOTNOTE3", Mid(TAL, 1, 50))
             xmlWriter.WriteElementString("FOOTNOTE4", "")
@@ -452,6 +452,7 @@ Partial Public Class LogoManualClass
             ObClass.Dispose()
             Return "ok"
         End If
+        End Using
     End Function
 
     ''' <summary>

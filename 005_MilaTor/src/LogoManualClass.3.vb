@@ -18,7 +18,7 @@ Partial Public Class LogoManualClass
         Dim db_pass As String = Split(arg2, "<#>")(9)
 
         Dim myCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand()
-        Dim mySqlConn As SqlClient.SqlConnection = New SqlClient.SqlConnection()
+        Using mySqlConn As SqlClient.SqlConnection = New SqlClient.SqlConnection()
 
         Dim Command As SqlClient.SqlCommand = New SqlClient.SqlCommand
 
@@ -91,6 +91,7 @@ Partial Public Class LogoManualClass
         ' Any status other than "ok" or "error" also returns "ok", with the slip left unchanged.
         Objectc.Dispose()
         Return "ok"
+        End Using
     End Function
 
 End Class

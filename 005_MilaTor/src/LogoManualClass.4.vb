@@ -21,7 +21,7 @@ Partial Public Class LogoManualClass
         Dim PaketType As String = Split(arg2, "<#>")(8)
         Dim CariTipKodu As String = Split(arg2, "<#>")(9)
         Dim comm As SqlClient.SqlCommand = New SqlClient.SqlCommand
-        Dim VTconn As SqlClient.SqlConnection = New SqlClient.SqlConnection
+        Using VTconn As SqlClient.SqlConnection = New SqlClient.SqlConnection
         Dim comm2 As SqlClient.SqlCommand = New SqlClient.SqlCommand
         Dim dr As SqlClient.SqlDataReader
         Try
@@ -215,7 +215,7 @@ Partial Public Class LogoManualClass
             writerStatus.WriteElementString("SOURCE_COST_GRP", CInt(Split(fisambar, ",")(0)))
             writerStatus.WriteElementString("DIVISION", CInt(Split(fisisyeri, ",")(0)))
             ' Only the first 50 characters of the note are used.
-            writerStatus.WriteElementString("NOTES1", sqltirnak(Mid(ficariack, 1, 50)))
+            writerStatus.WriteElementString("NOTES1", Mid(ficariack, 1, 50))
             writerStatus.WriteElementString("CREATED_BY", "1")
             writerStatus.WriteElementString("DATE_CREATED", Format(Now.Day, "00") + "." + Format(Now.Month, "00") + "." & Now.Year)
             writerStatus.WriteElementString("HOUR_CREATED", Format(Now.Hour, "00"))
@@ -451,6 +451,7 @@ Partial Public Class LogoManualClass
             obj.Dispose()
             Return "ok"
         End If
+        End Using
     End Function
 
     ''' <summary>

@@ -20,7 +20,7 @@ Partial Public Class LogoManualClass
         Dim ObjPort As String = Split(arg2, "<#>")(9)
 
         Dim SqlCommand As New SqlClient.SqlCommand
-        Dim SqlConnection As New SqlClient.SqlConnection
+        Using SqlConnection As New SqlClient.SqlConnection
         Dim SqlCommandSet As New SqlClient.SqlCommand
 
         Try
@@ -93,6 +93,7 @@ Partial Public Class LogoManualClass
         ' A status other than "ok" or "error" also returns "ok" but leaves the record unchanged.
         ObjectClas.Dispose()
         Return "ok"
+        End Using
     End Function
 
     ''' <summary>

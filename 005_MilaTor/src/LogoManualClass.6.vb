@@ -23,7 +23,7 @@ Partial Public Class LogoManualClass
 
 
         Dim sqlcommand1 As New SqlClient.SqlCommand
-        Dim sqllconn As New SqlClient.SqlConnection
+        Using sqllconn As New SqlClient.SqlConnection
         Dim sqlcommand2 As New SqlClient.SqlCommand
         Try
             sqllconn.ConnectionString = "Server=" + sunucuadi + ";User ID=" + kullanici + ";Password=" + sifre + ""
@@ -178,7 +178,7 @@ Partial Public Class LogoManualClass
             ErrorString = "error"
             ReceivedData = CompressString(Err.Description)
             Log_SqlControl("BEGIN TRANSACTION->" + Err.Description)
-            GoTo HataVar
+            Return "error"
         End Try
 
         '******************STFICHE******************
@@ -505,7 +505,7 @@ Partial Public Class LogoManualClass
                 sqlcommand2.Connection = sqllconn
                 sqlcommand2.CommandText = sarafis
 
-                logoccslotinslliref = "0"
+                logoccslotinslliref = ""
 
                 Try
                     sqldatareader1 = sqlcommand2.ExecuteReader
@@ -588,13 +588,13 @@ Partial Public Class LogoManualClass
                 sqldatareader1.Close()
 
                 If logocslottrackingtype = "1" Then
-                    logocslotinslamount = CDbl(dt.Rows(i)("MIKTAR")) / logocinunitpriceamount * logocinamount
-                    logocslotpriceamount = CDbl(dt.Rows(i)("MIKTAR")) / logocinunitpriceamount * logocinamount
-                    logocslotpriceucurr = CDbl(dt.Rows(i)("MIKTAR"))
-                    logocslotpriceuprice = CDbl(dt.Rows(i)("MIKTAR")) / logocinunitpriceamount * logocinamount
-                    logocslottmpuprice = CDbl(dt.Rows(i)("MIKTAR"))
-                    logocslotprice = CDbl(dt.Rows(i)("MIKTAR"))
-                    logocslotunitprice = CDbl(dt.Rows(i)("MIKTAR")) / logocinunitpriceamount * logocinamount
+                    logocslotinslamount = CDbl(mSerilotMiktarliste(y)) / logocinunitpriceamount * logocinamount
+                    logocslotpriceamount = CDbl(mSerilotMiktarliste(y)) / logocinunitpriceamount * logocinamount
+                    logocslotpriceucurr = CDbl(mSerilotMiktarliste(y))
+                    logocslotpriceuprice = CDbl(mSerilotMiktarliste(y)) / logocinunitpriceamount * logocinamount
+                    logocslottmpuprice = CDbl(mSerilotMiktarliste(y))
+                    logocslotprice = CDbl(mSerilotMiktarliste(y))
+                    logocslotunitprice = CDbl(mSerilotMiktarliste(y)) / logocinunitpriceamount * logocinamount
                 ElseIf logocslottrackingtype = "2" Then
                     logocslotinslamount = 1
                     logocslotpriceamount = 1
@@ -640,7 +640,7 @@ Partial Public Class LogoManualClass
                 sqlcommand2.Connection = sqllconn
                 sqlcommand2.CommandText = sarafis
 
-                logoccslotinslliref = "0"
+                logoccslotinslliref = ""
 
                 Try
                     sqldatareader1 = sqlcommand2.ExecuteReader
@@ -728,6 +728,7 @@ HataVar:
         sqllconn.Close()
         Return "error"
 
+        End Using
     End Function
 
 

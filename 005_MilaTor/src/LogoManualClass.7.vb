@@ -23,7 +23,7 @@ Partial Public Class LogoManualClass
         Dim _LogoFRM As String = Split(arg2, "<#>", , CompareMethod.Binary)(8)
         Dim _LogoFIRM As String = Split(arg2, "<#>", , CompareMethod.Binary)(9)
         Dim SqlComL As New SqlCommand
-        Dim SqlConL As New SqlConnection
+        Using SqlConL As New SqlConnection
         Dim SqlComLL As New SqlCommand
         Dim SqlReaderL As SqlDataReader
         Try
@@ -147,17 +147,22 @@ Partial Public Class LogoManualClass
             SqlComLL.ExecuteNonQuery()
             sonuc(0) = "ok"
         Catch ex As Exception
+            If SqlReaderL IsNot Nothing AndAlso Not SqlReaderL.IsClosed Then SqlReaderL.Close()
             SqlComLL.Connection = SqlConL
             SqlComLL.Parameters.Clear()
             SqlComLL.CommandText = "ROLLBACK TRANSACTION"
-            SqlComLL.ExecuteNonQuery()
+            Try
+                SqlComLL.ExecuteNonQuery()
+            Catch
+            End Try
             ErrorString = "error"
-            ReceivedData = CompressString(Err.Description)
-            Log_SqlControl("Logomanualfisgerial 101->" & Err.Description)
+            ReceivedData = CompressString(ex.Message)
+            Log_SqlControl("Logomanualfisgerial 101->" & ex.Message)
             Return "error"
         End Try
 
         Return "ok"
+        End Using
     End Function
 
 End Class

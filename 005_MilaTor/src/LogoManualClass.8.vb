@@ -26,7 +26,7 @@ Partial Public Class LogoManualClass
         Dim donemno As String = Split(arg2, "<#>")(9)
 
         Dim SqlcomutilConfig As New SqlCommand
-        Dim Sqlcon As New SqlConnection ' connection  oluştur.
+        Using Sqlcon As New SqlConnection ' connection  oluştur.
         Dim sqlcomm As New SqlCommand
 
         Try
@@ -276,7 +276,7 @@ Partial Public Class LogoManualClass
 
             Log_SqlControl("LogoNormalmalcikisFisisle 107->" & Err.Description)
 
-            GoTo GeriAl
+            Return "error"
 
         End Try
 
@@ -334,7 +334,7 @@ Partial Public Class LogoManualClass
         sqlquery = Replace(sqlquery, "<ACK4>", "")
         sqlquery = Replace(sqlquery, "<GUID>", UCase(Guid.NewGuid.ToString))
         sqlquery = Replace(sqlquery, "<GENELINDTOPLAMI>", rakamvn1(gindtopakt))
-        sqlquery = Replace(sqlquery, "<TOPLAMINDIRIM>", rakamvn1(indtopakt + indtopakt)) 'tanımsız
+        sqlquery = Replace(sqlquery, "<TOPLAMINDIRIM>", rakamvn1(indtopakt)) 'tanımsız
         sqlquery = Replace(sqlquery, "<KDVHARICTUTAR-SATIRINDIRIMTOPLAMI>", rakamvn1(indlitopakt)) 'tanımsız
         sqlquery = Replace(sqlquery, "<TOPLAMKDVTUTARI>", rakamvn1(kdvtopakt))
         sqlquery = Replace(sqlquery, "<KDVHARICTOPLAMTUTAR>", rakamvn1(grostotakt))
@@ -369,13 +369,13 @@ Partial Public Class LogoManualClass
                 Dim f_tarih As String = Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year
                 Dim kayit_time As String = saathesaplama(Now.Hour & ":" & Now.Minute & ":" & Now.Second)
                 sqlcomm.Connection = Sqlcon
-                sqlcomm.CommandText = "UPDATE " & donemno & "_STFICHE SET EINVOICE='1',EDESPATCH='1',PROFILEID='" & profilid & "',SHIPDATE='" & f_tarih & "',SHIPTIME='" & kayit_time & "',DOCDATE='" & f_tarih & "',DOCTIME='" & kayit_time & "' WHERE LOGICALREF='" & gidfinal & "'"
+                sqlcomm.CommandText = "UPDATE " & veritabani & ".." & donemno & "_STFICHE SET EINVOICE='1',EDESPATCH='1',PROFILEID='" & profilid & "',SHIPDATE='" & f_tarih & "',SHIPTIME='" & kayit_time & "',DOCDATE='" & f_tarih & "',DOCTIME='" & kayit_time & "' WHERE LOGICALREF='" & gidfinal & "'"
                 sqlcomm.ExecuteNonQuery()
 
             End If
 
         Catch ex As Exception
-
+            If objDr IsNot Nothing AndAlso Not objDr.IsClosed Then objDr.Close()
             ErrorString = "error"
             ReceivedData = CompressModule.CompressString(Err.Description)
 
@@ -551,6 +551,7 @@ Partial Public Class LogoManualClass
 
             sqlcomm.Connection = Sqlcon
             sqlcomm.CommandText = sqlquery21
+            gid = ""
             Try
                 objDr = sqlcomm.ExecuteReader()
                 While objDr.Read
@@ -686,7 +687,7 @@ Partial Public Class LogoManualClass
                 sqlcomm.Connection = Sqlcon
                 sqlcomm.CommandText = sqlquery11
 
-                gid2 = "0"
+                gid2 = ""
                 Try
                     objDr = sqlcomm.ExecuteReader()
                     While objDr.Read
@@ -789,6 +790,7 @@ GeriAl:
         Return "error"
 
 
+        End Using
     End Function
 
 End Class

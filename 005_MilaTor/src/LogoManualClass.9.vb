@@ -20,7 +20,7 @@ Partial Public Class LogoManualClass
         Dim logotabloonek As String = dataarray(9)
         Dim sqlcommandstr As String
         Dim sqlcommand As New SqlClient.SqlCommand
-        Dim sqlbaglan As New SqlClient.SqlConnection
+        Using sqlbaglan As New SqlClient.SqlConnection
         Dim sqlcommand1 As New SqlClient.SqlCommand
         Try
             sqlbaglan.ConnectionString = "Server=" & ipadresi & ";User ID=" & sqluser & ";Password=" & sqlpass & ""
@@ -123,16 +123,21 @@ Partial Public Class LogoManualClass
             sqlcommand1.ExecuteNonQuery()
             sonuc(0) = "ok"
         Catch ex As Exception
+            If sqldr IsNot Nothing AndAlso Not sqldr.IsClosed Then sqldr.Close()
             sqlcommand1.Connection = sqlbaglan
             sqlcommand1.CommandText = "ROLLBACK TRANSACTION"
-            sqlcommand1.ExecuteNonQuery()
+            Try
+                sqlcommand1.ExecuteNonQuery()
+            Catch
+            End Try
             ErrorString = "error"
-            ReceivedData = CompressString(Err.Description)
-            Log_SqlControl("Logomanualfisgerial 101->" & Err.Description)
+            ReceivedData = CompressString(ex.Message)
+            Log_SqlControl("Logomanualfisgerial 101->" & ex.Message)
             Return "error"
         End Try
         Return "ok"
 
+        End Using
     End Function
     Function Logomanualmalcikisfisyazdir(ByVal arg2 As String, ByVal printdata As String) As String
         Dim dataarray() As String = Split(arg2, "<#>")
@@ -146,7 +151,7 @@ Partial Public Class LogoManualClass
         Dim logotabloonek As String = dataarray(9)
         Dim sqlcommandstr As String
         Dim sqlcommand As New SqlClient.SqlCommand
-        Dim sqlbaglan As New SqlClient.SqlConnection
+        Using sqlbaglan As New SqlClient.SqlConnection
         Dim sqlcommand1 As New SqlClient.SqlCommand
         Try
             sqlbaglan.ConnectionString = "Server=" & ipadresi & ";User ID=" & sqluser & ";Password=" & sqlpass & ""
@@ -222,6 +227,7 @@ Partial Public Class LogoManualClass
             Return "error"
         End Try
         Return "ok"
+        End Using
     End Function
     Function saathesaplama(ByVal saatdegeri As Object) As String
         Dim dondurulecekdeger As String

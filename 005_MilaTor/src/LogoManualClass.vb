@@ -254,6 +254,7 @@ Partial Public Class LogoManualClass
                 ErrorString = "error"
                 ReceivedData = CompressString(Err.Description)
                 Log_SqlControl("MobilSQLToGetData 101->" & Err.Description)
+                sqlConnec.Close()
                 Return "error"
             End Try
             Dim tmpxml As New XmlDocument
@@ -330,6 +331,7 @@ Partial Public Class LogoManualClass
             ErrorString = "error"
             ReceivedData = CompressString(Err.Description)
             Log_SqlControl("MobilSQLToSaveData 101->" & Err.Description)
+            sqlConnec.Close()
             Return "error"
         End Try
         Dim sqldr As SqlDataReader = Nothing
@@ -348,14 +350,17 @@ Partial Public Class LogoManualClass
             sqlcmd.CommandText = "COMMIT TRANSACTION"
             sqlcmd.ExecuteNonQuery()
             sqlConnec.Close()
-        Catch
+        Catch ex As Exception
             If sqldr IsNot Nothing AndAlso Not sqldr.IsClosed Then sqldr.Close()
             sqlcmd.Connection = sqlConnec
             sqlcmd.CommandText = "ROLLBACK TRANSACTION"
-            sqlcmd.ExecuteNonQuery()
+            Try
+                sqlcmd.ExecuteNonQuery()
+            Catch
+            End Try
             ErrorString = "error"
-            ReceivedData = CompressString(Err.Description)
-            Log_SqlControl("MobilSQLToSaveData 102->" & Err.Description)
+            ReceivedData = CompressString(ex.Message)
+            Log_SqlControl("MobilSQLToSaveData 102->" & ex.Message)
             sqlConnec.Close()
             Return "error"
         End Try

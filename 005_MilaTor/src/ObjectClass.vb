@@ -37,6 +37,7 @@ Public Class ObjectClass : Implements IDisposable
             Dim data As Data = lg.NewDataObject(GetUnityObjects(arg2))
             data.ImportFromXmlStr(dataname, Trim(strXml))
             If Not data.Post Then
+                SonucX(0) = "error" : SonucX(1) = ""
                 ' A nonzero ErrorCode is reported as a database error, and validation errors are
                 ' then not read.
                 If data.ErrorCode <> 0 Then
@@ -46,9 +47,8 @@ Public Class ObjectClass : Implements IDisposable
                     If data.ValidateErrors.Count > 0 Then
                         For i As Integer = 0 To data.ValidateErrors.Count - 1
                             SonucX(0) = "error"
-                            ' Each validation error is appended with &=. SonucX(1) starts as
-                            ' Nothing, which & treats as empty, so the first entry has no leading
-                            ' text.
+                            ' Each validation error is appended with &=. SonucX(1) starts
+                            ' empty, so the first entry has no leading text.
                             SonucX(1) &= "(" & data.ValidateErrors.Item(i).ID.ToString & ") - " & data.ValidateErrors.Item(i).Error
                             Log_ObjectSave("ObjectWrite: ValidateErrors(" & data.ValidateErrors.Item(i).ID.ToString & ") - " & data.ValidateErrors.Item(i).Error)
                         Next
@@ -102,19 +102,18 @@ Public Class ObjectClass : Implements IDisposable
             Query1.Statement = "SELECT LOGICALREF FROM " & strFirmaYil & "_SLTRANS WHERE STFICHEREF='" & IntRef.Replace("'", "''") & "'"
             If Query1.OpenDirect Then
                 Dim kayitVar As Boolean = Query1.First
-                ' TransInsRef is overwritten on every row, so after the loop it holds the last
-                ' row's LOGICALREF. It stays empty when the document has no SLTRANS rows, and then
-                ' the shipped check is skipped.
+                ' TransInsRef collects every row's LOGICALREF as a quoted list. It stays empty when
+                ' the document has no SLTRANS rows, and then the shipped check is skipped.
                 Do While kayitVar
-                    TransInsRef = Query1.QueryFields.Item(0).Value.ToString
+                    TransInsRef &= If(TransInsRef = "", "", ",") & "'" & Query1.QueryFields.Item(0).Value.ToString & "'"
                     kayitVar = Query1.Next
                 Loop
                 Query1.Close()
             End If
             If TransInsRef <> "" Then
                 ' TransInsRef was read from the database, not from the caller. Any row whose
-                ' INSLTRANSREF points at it marks the document as having shipped serial/lot stock.
-                Query1.Statement = "SELECT LOGICALREF FROM " & strFirmaYil & "_SLTRANS WHERE INSLTRANSREF='" & TransInsRef & "'"
+                ' INSLTRANSREF points at one of them marks the document as having shipped serial/lot stock.
+                Query1.Statement = "SELECT LOGICALREF FROM " & strFirmaYil & "_SLTRANS WHERE INSLTRANSREF IN (" & TransInsRef & ")"
                 If Query1.OpenDirect Then
                     Dim seriKayitVar As Boolean = Query1.First
                     Do While seriKayitVar
@@ -145,6 +144,7 @@ Public Class ObjectClass : Implements IDisposable
         Try
             Dim data As Data = lg.NewDataObject(GetUnityObjects(arg2))
             If Not data.Delete(IntRef) Then
+                SonucX(0) = "error" : SonucX(1) = ""
                 If data.ErrorCode <> 0 Then
                     SonucX(0) = "error" : SonucX(1) = "DBError(" & data.ErrorCode.ToString & ")-" & data.ErrorDesc & data.DBErrorDesc
                 Else

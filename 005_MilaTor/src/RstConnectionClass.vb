@@ -53,7 +53,9 @@ Public Class RstConnectionClass
     Private Sub Supersc_NewMessageReceived(ByVal session As WebSocketSession, ByVal value As String) Handles Supersc.NewMessageReceived
         Log_SessionControl("NewMessage: " & session.SessionID & "= " & value)
         Try
-            sessionslistmsg(sessionslistindex.IndexOf(session.SessionID)) = value
+            SyncLock sessionslistindex
+                sessionslistmsg(sessionslistindex.IndexOf(session.SessionID)) = value
+            End SyncLock
         Catch ex As Exception
             Log_ConServer("Supersc_NewMessageReceived: " & Err.Description)
         End Try
@@ -61,25 +63,29 @@ Public Class RstConnectionClass
     Private Sub Supersc_NewSessionConnected(ByVal session As WebSocketSession) Handles Supersc.NewSessionConnected
         Log_SessionControl(vbNewLine & "NewSessionConnected: " & session.SessionID)
         Dim bul As Integer = 0
-        For k As Integer = 0 To sessionslistindex.Count - 1
-            If sessionslistindex(k) = session.SessionID Then
-                bul = 1
-            End If
-        Next
-        Try
-            If bul = 0 Then
-                sessionslistindex.Add(session.SessionID)
-                sessionslistmsg.Add("")
-            End If
-        Catch ex As Exception
-            Log_ConServer("Supersc_NewSessionConnected: " & Err.Description)
-        End Try
+        SyncLock sessionslistindex
+            For k As Integer = 0 To sessionslistindex.Count - 1
+                If sessionslistindex(k) = session.SessionID Then
+                    bul = 1
+                End If
+            Next
+            Try
+                If bul = 0 Then
+                    sessionslistindex.Add(session.SessionID)
+                    sessionslistmsg.Add("")
+                End If
+            Catch ex As Exception
+                Log_ConServer("Supersc_NewSessionConnected: " & Err.Description)
+            End Try
+        End SyncLock
     End Sub
     Private Sub Supersc_SessionClosed(ByVal session As WebSocketSession, ByVal value As SuperSocket.SocketBase.CloseReason) Handles Supersc.SessionClosed
         Log_SessionControl("SessionClosed: " & session.SessionID)
         Try
-            sessionslistmsg.RemoveAt(sessionslistindex.IndexOf(session.SessionID))
-            sessionslistindex.Remove(session.SessionID)
+            SyncLock sessionslistindex
+                sessionslistmsg.RemoveAt(sessionslistindex.IndexOf(session.SessionID))
+                sessionslistindex.Remove(session.SessionID)
+            End SyncLock
         Catch ex As Exception
             Log_ConServer("Supersc_SessionClosed: " & Err.Description)
         End Try
@@ -90,8 +96,10 @@ Public Class RstConnectionClass
         Dim packettype As String = ""
         Dim service As String = ""
         Try
-            Log_SessionControl("NewDataReceived: " & sessionslistmsg(sessionslistindex.IndexOf(session.SessionID)))
-            receiveddata = sessionslistmsg(sessionslistindex.IndexOf(session.SessionID))
+            SyncLock sessionslistindex
+                Log_SessionControl("NewDataReceived: " & sessionslistmsg(sessionslistindex.IndexOf(session.SessionID)))
+                receiveddata = sessionslistmsg(sessionslistindex.IndexOf(session.SessionID))
+            End SyncLock
             If InStr(receiveddata, "|") > 0 Then
                 processname = Split(receiveddata, "|")(0)
                 packettype = Split(receiveddata, "|")(1)
@@ -166,8 +174,10 @@ Public Class RstConnectionClass
                 End If
             End If
             If processname = "CSLibrary" Then
-                CsLibrarysession = session
-                CsLibrary.Start(packettype, value)
+                SyncLock CsLibrary
+                    CsLibrarysession = session
+                    CsLibrary.Start(packettype, value)
+                End SyncLock
             End If
             If processname = "SQLToGetDataSetXmlString" Then
                 Log_SessionControl("NewDataReceived(SQLToGetDataSetXmlString): " & value.Length)
@@ -198,8 +208,7 @@ Public Class RstConnectionClass
 
             If processname = "DataFirmaDonemWrite" Then
                 Log_SessionControl("NewDataReceived(DataFirmaDonemWrite): " & value.Length)
-                DataFirmaDonemWrite(packettype)
-                session.Send("ok")
+                session.Send(If(DataFirmaDonemWrite(packettype), "ok", "error"))
                 Dim newData() As Byte = CompressByte(Encoding.UTF8.GetBytes(""))
                 session.Send(newData, 0, newData.Length)
             End If
@@ -251,7 +260,7 @@ Public Class RstConnectionClass
         End If
     End Sub
 
-    Public Sub DataFirmaDonemWrite(ByVal arg2 As String)
+    Public Function DataFirmaDonemWrite(ByVal arg2 As String) As Boolean
         Try
             Dim server As String = Split(arg2, "<#>")(1)
             Dim Sqldatabase As String = Split(arg2, "<#>")(2)
@@ -274,9 +283,10 @@ Public Class RstConnectionClass
             WriteINI("server", "objcekCheckState", objcekCheckState, ApplicationPath() & "\DataFirmaDonem.ini")
             WriteINI("server", "ProgramBilgileriFirma", ProgramBilgileriFirma, ApplicationPath() & "\DataFirmaDonem.ini")
         Catch ex As Exception
-
+            Return False
         End Try
-    End Sub
+        Return True
+    End Function
     Public Sub GetDataFirmaDonem(ByVal session As WebSocketSession)
         Try
             Dim Sqlserver As String = ReadINI("server", "server", ApplicationPath() & "\DataFirmaDonem.ini")

@@ -123,7 +123,7 @@ Public Class MilaTorTests
         Using client As New MilaTorClient
             client.Send("LogoObject|8||", "")
             Dim reference = NewSlip(client)
-            Servers.Sql.RunScript("LOGODB", "INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "00, " & reference & ", 0) INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "01, 0, " & reference & "00)")
+            Servers.Sql.RunScript("LOGODB", "INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "00, " & reference & ", 0) INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "01, 0, " & reference & "00) INSERT INTO LG_001_01_SLTRANS (LOGICALREF, STFICHEREF, INSLTRANSREF) VALUES (" & reference & "02, " & reference & ", 0)")
             Assert.Equal({"error", "Fişte Sevk Edilmiş Seri/Lot ve Stok Yeri Bilgisi Olan Malzemeler var."}, client.Send("LogoObject|10|1|", reference))
             Servers.Sql.RunScript("LOGODB", "DELETE FROM LG_001_01_SLTRANS WHERE STFICHEREF=" & reference & " OR INSLTRANSREF=" & reference & "00")
             Assert.Equal({"ok", ""}, client.Send("LogoObject|10|1|", reference))

@@ -37,12 +37,14 @@ Public Class MobilSlipTests
         Return client.Send("MobilSQLToGetData|" & login & name & "<#>" & route & "<#>LOGOMANUAL<#>LG_001<#>LG_001_01<#>|", id, False)
     End Function
 
-    ''' <summary>A warehouse slip with an untracked line and a lot-tracked line of the given lot quantity.</summary>
-    Private Function DepoSlip(lineQuantity As Integer, lotQuantity As Integer) As String
+    ''' <summary>A warehouse slip with an untracked line and a lot-tracked line holding lots of the given quantities.</summary>
+    Private Function DepoSlip(lineQuantity As Integer, trackedQuantity As Integer, ParamArray lotQuantities() As Integer) As String
         Dim id = Save("INSERT INTO MOBIL..DEPOTRANSFIS (FISNO, TARIH, CISYERI, CAMBAR, GISYERI, GAMBAR, CARIREF, CRKOD, CARI, ACK, TED, TAL, ONAY, LFREF) VALUES ('D1', '15-03-2026', '0,', '1,Merkez', '0,', '2,Depo', 0, '', '', 'not', '', '', '0', 0)")
         Save("INSERT INTO MOBIL..DEPOTRANS (FISREF, ITEMREF, CODE, NAME, BIRIM, BIRIMREF, BSETREF, MIKTAR, TRACKTYPE) VALUES (" & id & ", 1, 'M1', 'Malzeme', 'ADET', 1, 1, " & lineQuantity & ", 0)")
-        Dim line = Save("INSERT INTO MOBIL..DEPOTRANS (FISREF, ITEMREF, CODE, NAME, BIRIM, BIRIMREF, BSETREF, MIKTAR, TRACKTYPE) VALUES (" & id & ", 1, 'M1', 'Malzeme', 'ADET', 1, 1, 1, 1)")
-        Save("INSERT INTO MOBIL..DEPOSERILOT (PLACE, DTRANSREF, SLTRANSREF, SERILOT, MIKTAR, OUTLFISREF) VALUES (1, " & line & ", 1, 'LOT1', " & lotQuantity & ", 0)")
+        Dim line = Save("INSERT INTO MOBIL..DEPOTRANS (FISREF, ITEMREF, CODE, NAME, BIRIM, BIRIMREF, BSETREF, MIKTAR, TRACKTYPE) VALUES (" & id & ", 1, 'M1', 'Malzeme', 'ADET', 1, 1, " & trackedQuantity & ", 1)")
+        For Each lotQuantity In lotQuantities
+            Save("INSERT INTO MOBIL..DEPOSERILOT (PLACE, DTRANSREF, SLTRANSREF, SERILOT, MIKTAR, OUTLFISREF) VALUES (1, " & line & ", 1, 'LOT1', " & lotQuantity & ", 0)")
+        Next
         Return id
     End Function
 
@@ -58,7 +60,7 @@ Public Class MobilSlipTests
 
     <Fact>
     Public Sub DepoSlipGoesThroughTheLogoObjectAndBack()
-        Dim id = DepoSlip(2, 1)
+        Dim id = DepoSlip(2, 1, 1)
         Assert.Equal({"ok", ""}, Operation("depologoisle", "1", id))
         Assert.Matches("""ONAY"":""5"",""LFREF"":""[1-9]\d*""", Query("SELECT ONAY, LFREF FROM MOBIL..DEPOTRANSFIS WHERE ID=" & id))
         Assert.Equal({"ok", ""}, Operation("depologogerial", "1", id))
@@ -67,13 +69,13 @@ Public Class MobilSlipTests
 
     <Fact>
     Public Sub DepoSlipIsWrittenIntoTheLogoTablesAndTakenBack()
-        Dim id = DepoSlip(3, 1)
+        Dim id = DepoSlip(5, 3, 1, 2)
         Assert.Equal({"ok", ""}, Operation("depologoisle", "0", id))
         Dim lfref = Text.RegularExpressions.Regex.Match(Query("SELECT ONAY, LFREF FROM MOBIL..DEPOTRANSFIS WHERE ID=" & id), """ONAY"":""5"",""LFREF"":""(\d+)""").Groups(1).Value
         Assert.Contains("""N"":""1""", Logo("STFICHE", lfref))
         Assert.Contains("""N"":""4""", Logo("STLINE", lfref))
-        Assert.Equal("{""DATA"":{""Table"":[{""MIKTAR"":""1""},{""MIKTAR"":""1""},{""MIKTAR"":""3""},{""MIKTAR"":""3""}]}}", Query("SELECT MIKTAR FROM LOGOMANUAL..LG_001_01_STLINE WHERE STFICHEREF=" & lfref & " ORDER BY MIKTAR"))
-        Assert.Contains("""N"":""2""", Logo("SLTRANS", lfref))
+        Assert.Equal("{""DATA"":{""Table"":[{""MIKTAR"":""3""},{""MIKTAR"":""3""},{""MIKTAR"":""5""},{""MIKTAR"":""5""}]}}", Query("SELECT MIKTAR FROM LOGOMANUAL..LG_001_01_STLINE WHERE STFICHEREF=" & lfref & " ORDER BY MIKTAR"))
+        Assert.Equal("{""DATA"":{""Table"":[{""MIKTAR"":""1""},{""MIKTAR"":""1""},{""MIKTAR"":""2""},{""MIKTAR"":""2""}]}}", Query("SELECT MIKTAR FROM LOGOMANUAL..LG_001_01_SLTRANS WHERE STFICHEREF=" & lfref & " ORDER BY MIKTAR"))
         Assert.Equal({"ok", ""}, Operation("depologogerial", "0", id))
         Assert.Contains("""N"":""0""", Logo("STFICHE", lfref) & Logo("STLINE", lfref))
         Assert.Contains("""ONAY"":""4""", Query("SELECT ONAY FROM MOBIL..DEPOTRANSFIS WHERE ID=" & id))
@@ -91,9 +93,11 @@ Public Class MobilSlipTests
     <Fact>
     Public Sub MaterialIssueIsWrittenIntoTheLogoTablesAndTakenBack()
         Dim id = KmcSlip(2)
+        Save("UPDATE MOBIL..KMCFIS SET PROFILID='1', INDTOP=2 WHERE ID=" & id)
         Assert.Equal({"ok", ""}, Operation("malcikislogoisle", "0", id))
         Dim lfref = Text.RegularExpressions.Regex.Match(Query("SELECT DRM, LFREF FROM MOBIL..KMCFIS WHERE ID=" & id), """DRM"":""1"",""LFREF"":""(\d+)""").Groups(1).Value
         Assert.Contains("""N"":""1""", Logo("STFICHE", lfref) & Logo("STLINE", lfref))
+        Assert.Contains("""TOPLAMINDIRIM"":""2"",""EINVOICE"":""1""", Query("SELECT TOPLAMINDIRIM, EINVOICE FROM LOGOMANUAL..LG_001_01_STFICHE WHERE LOGICALREF=" & lfref))
         Assert.Equal({"ok", ""}, Operation("malcikislogogerial", "0", id))
         Assert.Contains("""N"":""0""", Logo("STFICHE", lfref))
     End Sub
@@ -109,8 +113,8 @@ Public Class MobilSlipTests
     Public Sub SlipsAreRefusedAsTheChecksSay()
         Dim manual As New MilaTor.LogoManualClass
         Dim args = Function(name As String, route As String) login & name & "<#>" & route & "<#>LOGOMANUAL<#>LG_001<#>LG_001_01<#>"
-        Assert.Equal("Miktarı sıfır olan satırlar var. İşlem Durduruldu.", manual.MobilSQLToGetData(args("depologoisle", "1"), Encoding.UTF8.GetBytes(DepoSlip(0, 1))))
-        Assert.Equal("error", manual.MobilSQLToGetData(args("depologoisle", "1"), Encoding.UTF8.GetBytes(DepoSlip(2, 3))))
+        Assert.Equal("Miktarı sıfır olan satırlar var. İşlem Durduruldu.", manual.MobilSQLToGetData(args("depologoisle", "1"), Encoding.UTF8.GetBytes(DepoSlip(0, 1, 1))))
+        Assert.Equal("error", manual.MobilSQLToGetData(args("depologoisle", "1"), Encoding.UTF8.GetBytes(DepoSlip(2, 1, 3))))
         Assert.Equal("Seri/Lot numaralarında eksikler var. İşlem Durduruldu.", Encoding.UTF8.GetString(MilaTor.CompressModule.DECompressByte(manual.ReceivedData)))
         Assert.Equal("Kayıt Bulunamadı", manual.MobilSQLToGetData(args("malcikislogoisle", "1"), Encoding.UTF8.GetBytes("999999")))
         Assert.Equal("error", manual.MobilSQLToGetData(args("depologoisle", "0"), Encoding.UTF8.GetBytes("999999")))
