@@ -117,6 +117,9 @@ Partial Public Class LogoManualClass
             sqlcommand1.CommandText = "DELETE FROM " & sqlad(logodonemno) & ".." & sqlad(logotabloonek & "_STFICHE") & " WHERE LOGICALREF=@ref"
             sqlcommand1.Parameters.AddWithValue("@ref", logoref)
             sqlcommand1.ExecuteNonQuery()
+            ' sqlcommand still carries @id; the slip's status goes back in the same transaction.
+            sqlcommand.CommandText = "UPDATE " & sqlad(sirketno) & "..KMCFIS SET DRM='0',LFREF='0' WHERE ID=@id"
+            sqlcommand.ExecuteNonQuery()
             sqlcommand1.Connection = sqlbaglan
             sqlcommand1.Parameters.Clear()
             sqlcommand1.CommandText = "COMMIT TRANSACTION"

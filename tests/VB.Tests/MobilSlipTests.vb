@@ -100,6 +100,7 @@ Public Class MobilSlipTests
         Assert.Contains("""TOPLAMINDIRIM"":""2"",""EINVOICE"":""1""", Query("SELECT TOPLAMINDIRIM, EINVOICE FROM LOGOMANUAL..LG_001_01_STFICHE WHERE LOGICALREF=" & lfref))
         Assert.Equal({"ok", ""}, Operation("malcikislogogerial", "0", id))
         Assert.Contains("""N"":""0""", Logo("STFICHE", lfref))
+        Assert.Contains("""DRM"":""0"",""LFREF"":""0""", Query("SELECT DRM, LFREF FROM MOBIL..KMCFIS WHERE ID=" & id))
     End Sub
 
     <Fact>
