@@ -485,19 +485,19 @@ namespace UnityObjects
         doSalesActivity = 140,
     }
 
-    [ComImport, Guid("38757D5A-CE21-4A04-9D31-2C78E390A43A"), TypeLibType((short)4160)]
+    [ComImport, Guid("38757D5A-CE21-4A04-9D31-2C78E390A43A"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface ICollectionItem
     {
     }
 
-    [ComImport, Guid("23885513-13DC-4156-A90B-225CFEAAF492"), TypeLibType((short)4160)]
+    [ComImport, Guid("23885513-13DC-4156-A90B-225CFEAAF492"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface DataField : ICollectionItem
     {
         [DispId(0)]
         object Value { [return: MarshalAs(UnmanagedType.Struct)] get; [param: In, MarshalAs(UnmanagedType.Struct)] set; }
     }
 
-    [ComImport, Guid("70A361DC-D05B-4E67-8FDD-E408B7E5BC1C"), TypeLibType((short)4160)]
+    [ComImport, Guid("70A361DC-D05B-4E67-8FDD-E408B7E5BC1C"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface ValidateErrors
     {
         [DispId(1)]
@@ -507,7 +507,7 @@ namespace UnityObjects
         ValidateError this[[In] int index] { [return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
-    [ComImport, Guid("8EAC7E65-D9CD-4BF4-BA5E-75C26451F209"), TypeLibType((short)4160)]
+    [ComImport, Guid("8EAC7E65-D9CD-4BF4-BA5E-75C26451F209"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface ValidateError
     {
         [DispId(1)]
@@ -517,82 +517,82 @@ namespace UnityObjects
         string Error { [return: MarshalAs(UnmanagedType.BStr)] get; }
     }
 
-    [ComImport, Guid("44DC88CA-5816-4D0C-B4DA-1B860D45BC02"), TypeLibType((short)4096), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [ComImport, Guid("44DC88CA-5816-4D0C-B4DA-1B860D45BC02"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IApplicationEvents
     {
     }
 
-    [ComEventInterface(typeof(IApplicationEvents), typeof(IApplicationEvents_EventProvider)), TypeLibType((short)16)]
+    [ComEventInterface(typeof(IApplicationEvents), typeof(IApplicationEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden)]
     public interface IApplicationEvents_Event
     {
     }
 
-    [ComImport, Guid("47912048-78C4-4666-8034-D797694729E4"), TypeLibType((short)4160)]
+    [ComImport, Guid("47912048-78C4-4666-8034-D797694729E4"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface Condition : ICollectionItem
     {
     }
 
-    [ComImport, Guid("C0BB8AFD-7A2E-4535-8634-D788E2F02A49"), TypeLibType((short)4160)]
+    [ComImport, Guid("C0BB8AFD-7A2E-4535-8634-D788E2F02A49"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface CrmQueryResult : ICollectionItem
     {
     }
 
-    [ComImport, Guid("452BB11C-E104-4F5A-BC52-F385938BD33F"), TypeLibType((short)4160)]
+    [ComImport, Guid("452BB11C-E104-4F5A-BC52-F385938BD33F"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface Currency : ICollectionItem
     {
     }
 
-    [ComImport, Guid("0B18069D-9687-48E0-A90C-61C4FCC56384"), TypeLibType((short)4160)]
+    [ComImport, Guid("0B18069D-9687-48E0-A90C-61C4FCC56384"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface DataExtension : ICollectionItem
     {
     }
 
-    [ComImport, Guid("42CF71BA-64CF-4694-BB78-169984963B5D"), TypeLibType((short)4160)]
+    [ComImport, Guid("42CF71BA-64CF-4694-BB78-169984963B5D"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface ExtensionField : ICollectionItem
     {
     }
 
-    [ComImport, Guid("9FA0D5B7-3410-4196-9CF4-68CA7A5504CC"), TypeLibType((short)4160)]
+    [ComImport, Guid("9FA0D5B7-3410-4196-9CF4-68CA7A5504CC"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface FastRealizeSlipRefLists : ICollectionItem
     {
     }
 
-    [ComImport, Guid("DD62A785-4C81-4E77-BF15-BA9288985E4F"), TypeLibType((short)4160)]
+    [ComImport, Guid("DD62A785-4C81-4E77-BF15-BA9288985E4F"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface GroupField : ICollectionItem
     {
     }
 
-    [ComImport, Guid("2E5CC1F3-0457-480B-BE10-5E68E49B4F4E"), TypeLibType((short)4160)]
+    [ComImport, Guid("2E5CC1F3-0457-480B-BE10-5E68E49B4F4E"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface MeetTypeList : ICollectionItem
     {
     }
 
-    [ComImport, Guid("ADCBC210-4058-4FE0-8C6D-818D4DE5D0BF"), TypeLibType((short)4160)]
+    [ComImport, Guid("ADCBC210-4058-4FE0-8C6D-818D4DE5D0BF"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface ObjItem : ICollectionItem
     {
     }
 
-    [ComImport, Guid("F5849A6E-5700-4AE7-B09B-F94E3C8D7E69"), TypeLibType((short)4160)]
+    [ComImport, Guid("F5849A6E-5700-4AE7-B09B-F94E3C8D7E69"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface OrderField : ICollectionItem
     {
     }
 
-    [ComImport, Guid("66C027BC-1F4C-4D85-88F4-FD9705D1636D"), TypeLibType((short)4160)]
+    [ComImport, Guid("66C027BC-1F4C-4D85-88F4-FD9705D1636D"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface QTableProxy : ICollectionItem
     {
     }
 
-    [ComImport, Guid("70F2EC6C-C768-4593-996D-2F9BAA9795C9"), TypeLibType((short)4160)]
+    [ComImport, Guid("70F2EC6C-C768-4593-996D-2F9BAA9795C9"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface QuickProdSlipRefLists : ICollectionItem
     {
     }
 
-    [ComImport, Guid("2E1B6904-646F-4584-8C7E-20C2B8D6A2BD"), TypeLibType((short)4160)]
+    [ComImport, Guid("2E1B6904-646F-4584-8C7E-20C2B8D6A2BD"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface Relation : ICollectionItem
     {
     }
 
-    [ComImport, Guid("8490B819-3491-466C-8832-D3BAFCD9EE73"), TypeLibType((short)4160)]
+    [ComImport, Guid("8490B819-3491-466C-8832-D3BAFCD9EE73"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface SelectField : ICollectionItem
     {
     }

@@ -9,7 +9,7 @@ namespace UnityObjects
     /// COM coclass; ClassInterface 0 means no class interface is generated, so callers must go
     /// through IFactories or Factories.
     /// </summary>
-    [ComImport, ClassInterface((short) 0), Guid("ACD6FBBF-BD59-4C12-8F88-44446B35ED44"), TypeLibType((short) 2)]
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("ACD6FBBF-BD59-4C12-8F88-44446B35ED44"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class FactoriesClass : IFactories, Factories
     {
         /// <summary>

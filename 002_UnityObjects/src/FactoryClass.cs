@@ -8,7 +8,7 @@ namespace UnityObjects
     /// <summary>
     /// Members are extern; the COM object supplies every body at run time.
     /// </summary>
-    [ComImport, TypeLibType((short) 2), Guid("8AEEF37B-2080-4CD6-9C6C-125AA3302DE0"), ClassInterface((short) 0)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("8AEEF37B-2080-4CD6-9C6C-125AA3302DE0"), ClassInterface(ClassInterfaceType.None)]
     public class FactoryClass : IFactory, Factory
     {
         /// <summary>

@@ -9,7 +9,7 @@ namespace UnityObjects
     /// Coclass for one division; its DispIds differ from FactoryClass, so the two cannot share a
     /// dispatch table.
     /// </summary>
-    [ClassInterface((short) 0), TypeLibType((short) 2), Guid("4E8B4610-CEA1-437C-85BB-A4806345E5A8"), ComImport]
+    [ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("4E8B4610-CEA1-437C-85BB-A4806345E5A8"), ComImport]
     public class FactoryDivisionClass : IFactoryDivision, FactoryDivision
     {
         [DispId(6)]

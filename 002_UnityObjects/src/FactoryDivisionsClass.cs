@@ -8,7 +8,7 @@ namespace UnityObjects
     /// <summary>
     /// Collection coclass; DispId 0 below is the default indexer.
     /// </summary>
-    [ClassInterface((short) 0), Guid("7915EC8F-6FB5-4966-A8CD-5C6BAA98543F"), ComImport, TypeLibType((short) 2)]
+    [ClassInterface(ClassInterfaceType.None), Guid("7915EC8F-6FB5-4966-A8CD-5C6BAA98543F"), ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class FactoryDivisionsClass : IFactoryDivisions, FactoryDivisions
     {
         [DispId(0), SpecialName]

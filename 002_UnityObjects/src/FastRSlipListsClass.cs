@@ -9,7 +9,7 @@ namespace UnityObjects
     /// Add takes no arguments and returns nothing, so callers must fetch the new entry by index
     /// afterwards.
     /// </summary>
-    [ClassInterface((short) 0), TypeLibType((short) 2), ComImport, Guid("A73CD501-2C0F-44FF-AEE6-21BC4181ABE7")]
+    [ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), ComImport, Guid("A73CD501-2C0F-44FF-AEE6-21BC4181ABE7")]
     public class FastRSlipListsClass : IFastRSlipLists, FastRSlipLists
     {
         [DispId(3)]

@@ -8,7 +8,7 @@ namespace UnityObjects
     /// <summary>
     /// Coclass for a single field.
     /// </summary>
-    [ComImport, TypeLibType((short) 2), Guid("08747AFA-D5FF-4F2D-B7D3-B3CA9B698619"), ClassInterface((short) 0)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("08747AFA-D5FF-4F2D-B7D3-B3CA9B698619"), ClassInterface(ClassInterfaceType.None)]
     public class FieldClass : IField, Field
     {
         /// <summary>

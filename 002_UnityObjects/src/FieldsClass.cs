@@ -8,7 +8,7 @@ namespace UnityObjects
     /// <summary>
     /// Fields has no New method, so entries cannot be created from this collection.
     /// </summary>
-    [ClassInterface((short) 0), Guid("F6A016AD-2F28-4F29-8442-F6361A495739"), TypeLibType((short) 2), ComImport]
+    [ClassInterface(ClassInterfaceType.None), Guid("F6A016AD-2F28-4F29-8442-F6361A495739"), TypeLibType(TypeLibTypeFlags.FCanCreate), ComImport]
     public class FieldsClass : IFields, Fields
     {
         /// <summary>

@@ -5,7 +5,7 @@ namespace UnityObjects
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
-    [ComImport, Guid("5EB01DD4-FA91-47AB-8FB8-3CAD837D63A7"), ClassInterface((short) 0), TypeLibType((short) 2)]
+    [ComImport, Guid("5EB01DD4-FA91-47AB-8FB8-3CAD837D63A7"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class FirmClass : IFirm, Firm
     {
         /// <summary>

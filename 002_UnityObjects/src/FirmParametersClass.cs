@@ -5,7 +5,7 @@ namespace UnityObjects
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
-    [ClassInterface((short) 0), ComImport, Guid("A8C6A251-9508-4923-8B98-0CCD6E9BDC79"), TypeLibType((short) 2)]
+    [ClassInterface(ClassInterfaceType.None), ComImport, Guid("A8C6A251-9508-4923-8B98-0CCD6E9BDC79"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class FirmParametersClass : IFirmParameters, FirmParameters
     {
         /// <summary>

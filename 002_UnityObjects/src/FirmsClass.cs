@@ -5,7 +5,7 @@ namespace UnityObjects
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
-    [ClassInterface((short) 0), ComImport, Guid("9A46A5FC-C942-47F0-B089-AED64E8FEA44"), TypeLibType((short) 2)]
+    [ClassInterface(ClassInterfaceType.None), ComImport, Guid("9A46A5FC-C942-47F0-B089-AED64E8FEA44"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class FirmsClass : IFirms, Firms
     {
         /// <summary>

@@ -5,7 +5,7 @@ namespace UnityObjects
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
-    [TypeLibType((short) 2), ClassInterface((short) 0), Guid("8391F795-3C94-475C-BC15-ADBFA7C52331"), ComImport]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), Guid("8391F795-3C94-475C-BC15-ADBFA7C52331"), ComImport]
     public class GroupClauseClass : IGroupClause, GroupClause
     {
         [DispId(0), SpecialName]

@@ -8,7 +8,7 @@ namespace UnityObjects
     /// <summary>
     /// Filter coclass with void Add and Delete.
     /// </summary>
-    [TypeLibType((short) 2), ClassInterface((short) 0), ComImport, Guid("0C22B061-681C-47DF-B746-87542983E56C")]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), ComImport, Guid("0C22B061-681C-47DF-B746-87542983E56C")]
     public class GrpFilterClass : IGrpFilter, GrpFilter
     {
         [DispId(6)]

@@ -5,10 +5,10 @@ namespace UnityObjects
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// TypeLibType 0x1040 marks a dual, dispatchable interface; DispIds must match the type
+    /// A dual, dispatchable interface: DispIds must match the type
     /// library.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x1040), Guid("48A98301-F08D-11D3-A342-EA164C867CD8")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("48A98301-F08D-11D3-A342-EA164C867CD8")]
     public interface IApplication
     {
         [DispId(9)]

@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// Dual interface for user authorization codes.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x1040), Guid("791F35B9-9E93-4C35-A431-0369E45F1BB8")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("791F35B9-9E93-4C35-A431-0369E45F1BB8")]
     public interface IAuthCodes
     {
         /// <summary>

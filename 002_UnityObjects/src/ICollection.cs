@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// Base collection contract; derived interfaces redeclare these with the same DispIds.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x1040), Guid("E1E96613-6420-4846-9EA1-2431D75E3DBE")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("E1E96613-6420-4846-9EA1-2431D75E3DBE")]
     public interface ICollection
     {
         [DispId(0x1f7)]

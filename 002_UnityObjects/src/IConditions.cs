@@ -4,7 +4,7 @@ namespace UnityObjects
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
-    [ComImport, Guid("4BF6BC4C-7A10-4969-800B-07AD4087FA1B"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("4BF6BC4C-7A10-4969-800B-07AD4087FA1B"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IConditions : ICollection
     {
         /// <summary>

@@ -8,7 +8,7 @@ namespace UnityObjects
     /// COM import of a dispatch-style interface; the GUID must match the registered type library,
     /// and calls route through the runtime, so these members have no managed bodies.
     /// </summary>
-    [ComImport, Guid("A81FB520-3AA9-11D2-A896-006097EFAA06"), TypeLibType((short) 0x1050)]
+    [ComImport, Guid("A81FB520-3AA9-11D2-A896-006097EFAA06"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IFLibProxy
     {
         [DispId(1), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

@@ -10,7 +10,7 @@ namespace UnityObjects
     /// Collection of factories; DispIds 0x1f7 and 0x1f8 repeat on every collection here, so keep
     /// them in step with the type library.
     /// </summary>
-    [ComImport, Guid("B0A4B5B8-663D-4B63-A699-9FC51A983500"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("B0A4B5B8-663D-4B63-A699-9FC51A983500"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IFactories : ICollection
     {
         [DispId(0x1f7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

@@ -8,7 +8,7 @@ namespace UnityObjects
     /// <summary>
     /// Factory item; Post and Delete report success as a bool rather than throwing.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x1040), Guid("D012E193-1A17-4B65-9D0C-6ADB58067E65")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("D012E193-1A17-4B65-9D0C-6ADB58067E65")]
     public interface IFactory : ICollectionItem
     {
         [DispId(7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

@@ -9,7 +9,7 @@ namespace UnityObjects
     /// <summary>
     /// Collection of factory divisions, laid out the same as IFactories.
     /// </summary>
-    [ComImport, Guid("CF4374F7-9E08-44C5-9724-D660F278A1C3"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("CF4374F7-9E08-44C5-9724-D660F278A1C3"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IFactoryDivisions : ICollection
     {
         [DispId(0x1f7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

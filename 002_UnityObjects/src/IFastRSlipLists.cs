@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// Quick slip list exposing only Add and Delete by position.
     /// </summary>
-    [ComImport, Guid("8F1FC337-EBD0-441A-BB6D-0FB64142F2A9"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("8F1FC337-EBD0-441A-BB6D-0FB64142F2A9"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IFastRSlipLists
     {
         [DispId(3), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

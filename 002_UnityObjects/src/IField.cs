@@ -8,7 +8,7 @@ namespace UnityObjects
     /// <summary>
     /// Field item; it has no Post or Delete of its own.
     /// </summary>
-    [TypeLibType((short) 0x1040), Guid("0D85D3E0-A979-4CEB-8A86-23A4D65F3063"), ComImport]
+    [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("0D85D3E0-A979-4CEB-8A86-23A4D65F3063"), ComImport]
     public interface IField : ICollectionItem
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(2)]

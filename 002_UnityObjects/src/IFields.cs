@@ -9,7 +9,7 @@ namespace UnityObjects
     /// <summary>
     /// Field collection; it has no New member, so fields come from the COM side.
     /// </summary>
-    [TypeLibType((short) 0x1040), Guid("2F67937A-433E-45D7-B91B-452676967A3F"), ComImport]
+    [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("2F67937A-433E-45D7-B91B-452676967A3F"), ComImport]
     public interface IFields : ICollection
     {
         [DispId(0x1f7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

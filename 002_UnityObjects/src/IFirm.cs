@@ -9,7 +9,7 @@ namespace UnityObjects
     /// Firm item; the low DispIds differ from the 0x12d range used for custom table calls, so they
     /// must match the type library exactly.
     /// </summary>
-    [ComImport, Guid("7BD79359-95BA-4A1D-A6DE-9E4296D5ABB1"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("7BD79359-95BA-4A1D-A6DE-9E4296D5ABB1"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IFirm : ICollectionItem
     {
         [DispId(0x38), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

@@ -8,7 +8,7 @@ namespace UnityObjects
     /// <summary>
     /// Firm settings saved with Post, which reports success as a bool.
     /// </summary>
-    [ComImport, Guid("28CD4908-E6FF-46D1-95F5-91D4BCD9CBC0"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("28CD4908-E6FF-46D1-95F5-91D4BCD9CBC0"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IFirmParameters
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x3f)]

@@ -9,7 +9,7 @@ namespace UnityObjects
     /// <summary>
     /// Firm collection, laid out the same as the factory collections.
     /// </summary>
-    [TypeLibType((short) 0x1040), ComImport, Guid("8EE3685A-3663-4824-BBA8-3787CC3C658A")]
+    [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), ComImport, Guid("8EE3685A-3663-4824-BBA8-3787CC3C658A")]
     public interface IFirms : ICollection
     {
         [DispId(0x1f7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

@@ -9,7 +9,7 @@ namespace UnityObjects
     /// <summary>
     /// Collection of group fields forming a grouping clause.
     /// </summary>
-    [ComImport, Guid("390AB44C-C6BD-4AB9-8A7F-5D9A669A5881"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("390AB44C-C6BD-4AB9-8A7F-5D9A669A5881"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IGroupClause : ICollection
     {
         [DispId(0x1f7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

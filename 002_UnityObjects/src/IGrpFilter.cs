@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// Group filter exposing Add and Delete by position only.
     /// </summary>
-    [TypeLibType((short) 0x1040), Guid("0892A5A4-F9C2-4616-B101-CE1E27932E7F"), ComImport]
+    [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("0892A5A4-F9C2-4616-B101-CE1E27932E7F"), ComImport]
     public interface IGrpFilter
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(6)]

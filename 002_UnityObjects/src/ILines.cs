@@ -8,7 +8,7 @@ namespace UnityObjects
     /// COM interface for a collection of document lines; the runtime routes each call by DispId, so
     /// the DispId values must match the installed type library and must not be renumbered.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x1040), Guid("D9688E8D-88DD-4B80-BB44-CDD880839EA2")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("D9688E8D-88DD-4B80-BB44-CDD880839EA2")]
     public interface ILines : ICollection
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x1f7)]

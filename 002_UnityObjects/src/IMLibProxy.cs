@@ -8,7 +8,7 @@ namespace UnityObjects
     /// COM interface for a math helper; the object results come back as VARIANTs, so callers must
     /// cast them to the expected type.
     /// </summary>
-    [ComImport, Guid("89CCA980-208B-11D2-A4E4-008048EE323D"), TypeLibType((short) 0x1050)]
+    [ComImport, Guid("89CCA980-208B-11D2-A4E4-008048EE323D"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IMLibProxy
     {
         [DispId(1), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

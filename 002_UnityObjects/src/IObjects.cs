@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// COM collection of ObjItem entries; the DispIds must match the registered type library.
     /// </summary>
-    [Guid("44186073-2048-4D3B-8BB5-F7AD262BC7ED"), TypeLibType((short) 0x1040), ComImport]
+    [Guid("44186073-2048-4D3B-8BB5-F7AD262BC7ED"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface IObjects : ICollection
     {
         [DispId(0x1f7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

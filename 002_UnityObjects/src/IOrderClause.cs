@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// COM collection of OrderField entries that makes up a sort clause.
     /// </summary>
-    [Guid("F1BB6FF2-3566-4330-83B2-90867134DE5E"), ComImport, TypeLibType((short) 0x1040)]
+    [Guid("F1BB6FF2-3566-4330-83B2-90867134DE5E"), ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IOrderClause : ICollection
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x1f7)]

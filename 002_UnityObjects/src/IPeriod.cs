@@ -8,7 +8,7 @@ namespace UnityObjects
     /// A single accounting period as a collection item; each operation reports success through its
     /// bool return.
     /// </summary>
-    [Guid("ED897B93-FA16-4143-A830-33759EC16675"), ComImport, TypeLibType((short) 0x1040)]
+    [Guid("ED897B93-FA16-4143-A830-33759EC16675"), ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IPeriod : ICollectionItem
     {
         [DispId(5), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

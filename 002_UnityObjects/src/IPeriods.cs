@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// COM collection of Period objects, with the indexer as the default member at DispId 0.
     /// </summary>
-    [ComImport, Guid("8633B68D-BD0F-4DBF-8C5A-8DBF19305C4F"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("8633B68D-BD0F-4DBF-8C5A-8DBF19305C4F"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IPeriods : ICollection
     {
         [DispId(0x1f7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// Bare COM interface exposing only Add and Delete; its DispIds must match the type library.
     /// </summary>
-    [ComImport, Guid("7E38BF73-A8C7-46B8-B120-5B65528B21A6"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("7E38BF73-A8C7-46B8-B120-5B65528B21A6"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IPrdDispLines
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(3)]

@@ -8,7 +8,7 @@ namespace UnityObjects
     /// COM interface exposing only Add and Delete by index; the DispIds must match the type
     /// library.
     /// </summary>
-    [ComImport, Guid("693517D3-03C0-41E7-BD96-9663BF8F6955"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("693517D3-03C0-41E7-BD96-9663BF8F6955"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IPrdItmClsLines
     {
         [DispId(3), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

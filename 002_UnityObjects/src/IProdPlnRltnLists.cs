@@ -7,7 +7,7 @@ namespace UnityObjects
     /// <summary>
     /// COM interface for relation lists, exposing Add and Delete by index with matching DispIds.
     /// </summary>
-    [ComImport, Guid("62101038-E4CA-4DDD-A283-A24F026CC75B"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("62101038-E4CA-4DDD-A283-A24F026CC75B"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IProdPlnRltnLists
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(1)]

@@ -7,7 +7,7 @@ namespace UnityObjects
     /// COM import of a dispatch interface; the Guid and every DispId must match the server's type
     /// library, because calls are bound by those numbers, not by member order or name.
     /// </summary>
-    [ComImport, Guid("61A42F56-982A-4212-AE23-51602B5D02C1"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("61A42F56-982A-4212-AE23-51602B5D02C1"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IProductionApplication
     {
         [DispId(1)]

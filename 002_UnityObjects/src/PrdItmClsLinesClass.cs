@@ -6,8 +6,8 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport]
     [System.Runtime.InteropServices.Guid("BFBC9BD6-CA8C-4185-BD7D-5EB19F41C4CD")]
-    [System.Runtime.InteropServices.ClassInterface((short)0)]
-    [System.Runtime.InteropServices.TypeLibType((short)2)]
+    [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class PrdItmClsLinesClass : IPrdItmClsLines, PrdItmClsLines {
         /// <summary>
         /// InternalCall with extern means the runtime forwards the call to the COM object, so there

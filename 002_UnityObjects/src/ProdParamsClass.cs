@@ -4,8 +4,8 @@ namespace UnityObjects {
     /// fills it from a BOM, and ProdOrderAutomaticGenerateWithParams consumes it.
     /// </summary>
     [System.Runtime.InteropServices.ComImport]
-    [System.Runtime.InteropServices.ClassInterface((short)0)]
-    [System.Runtime.InteropServices.TypeLibType((short)2)]
+    [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.Guid("0CD5B09F-6F87-47C9-94F1-6D4E5CA9A165")]
     public class ProdParamsClass : IProdParams, ProdParams {
         /// <summary>

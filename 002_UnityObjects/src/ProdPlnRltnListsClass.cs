@@ -4,9 +4,9 @@ namespace UnityObjects {
     /// passed to ProdOrdPlannedRelations.
     /// </summary>
     [System.Runtime.InteropServices.ComImport]
-    [System.Runtime.InteropServices.ClassInterface((short)0)]
+    [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.Guid("2D311CC5-B2C8-4BBC-ABFD-44198A156EE2")]
-    [System.Runtime.InteropServices.TypeLibType((short)2)]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class ProdPlnRltnListsClass : IProdPlnRltnLists, ProdPlnRltnLists {
         /// <summary>
         /// Appends an entry to the relation list. Its DispId of 1 is local to this interface and

@@ -8,8 +8,8 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport]
     [System.Runtime.InteropServices.Guid("12790744-02ED-41DC-9FE9-C37F4FD15637")]
-    [System.Runtime.InteropServices.ClassInterface((short)0)]
-    [System.Runtime.InteropServices.TypeLibType((short)2)]
+    [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class ProductionApplicationClass : IProductionApplication, ProductionApplication {
         /// <summary>
         /// Returns an int result from the COM side. When a call fails, GetLastError and
@@ -61,11 +61,11 @@ namespace UnityObjects {
         public virtual extern bool FastRealizeFicheGenerate([System.Runtime.InteropServices.In] int prodOrdRef, [System.Runtime.InteropServices.In] int ItemRef, [System.Runtime.InteropServices.In] double prodAmnt, [System.Runtime.InteropServices.In] int uomRef, [System.Runtime.InteropServices.In] int method, [System.Runtime.InteropServices.In] bool removeSidePrdct, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] FastRealizeSlipRefLists SlipLists, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Optional] DateTime fcDate, [System.Runtime.InteropServices.In] int vrntRef = 0);
 
         /// <summary>
-        /// TypeLibFunc 64 marks this member as hidden in the type library. QuickProdFicheProc takes
+        /// FHidden hides this member in the type library. QuickProdFicheProc takes
         /// the same item and amount and adds slip lists, date and location.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        [System.Runtime.InteropServices.TypeLibFunc((short)64)]
+        [System.Runtime.InteropServices.TypeLibFunc(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.InteropServices.DispId(7)]
         public virtual extern bool QuickProdFicheGenerate([System.Runtime.InteropServices.In] int ItemRef, [System.Runtime.InteropServices.In] double prodAmnt);
 
@@ -131,7 +131,7 @@ namespace UnityObjects {
         /// </summary>
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(15)]
-        [System.Runtime.InteropServices.TypeLibFunc((short)64)]
+        [System.Runtime.InteropServices.TypeLibFunc(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         public virtual extern int ProdOrderAutomaticGenerateWithFicheNo([System.Runtime.InteropServices.In] int ItemRef, [System.Runtime.InteropServices.In] int BOMRef, [System.Runtime.InteropServices.In] int RevRef, [System.Runtime.InteropServices.In] DateTime targetDate, [System.Runtime.InteropServices.In] int FactoryNr, [System.Runtime.InteropServices.In] double PlnAmount, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] PrdItmClsLines ItemClsLines, [System.Runtime.InteropServices.In] DateTime ficheDate, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string ficheNo);
 
         /// <summary>
@@ -156,7 +156,7 @@ namespace UnityObjects {
         /// </summary>
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(18)]
-        [System.Runtime.InteropServices.TypeLibFunc((short)64)]
+        [System.Runtime.InteropServices.TypeLibFunc(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         public virtual extern bool FastRealizeFicheGeneratewithDate([System.Runtime.InteropServices.In] int prodOrdRef, [System.Runtime.InteropServices.In] int ItemRef, [System.Runtime.InteropServices.In] double prodAmnt, [System.Runtime.InteropServices.In] int uomRef, [System.Runtime.InteropServices.In] int method, [System.Runtime.InteropServices.In] bool removeSidePrdct, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] FastRealizeSlipRefLists SlipList, [System.Runtime.InteropServices.In] DateTime fcDate, [System.Runtime.InteropServices.In] int vrntRef = 0);
 
         /// <summary>
@@ -209,7 +209,7 @@ namespace UnityObjects {
         /// </summary>
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(25)]
-        [System.Runtime.InteropServices.TypeLibFunc((short)64)]
+        [System.Runtime.InteropServices.TypeLibFunc(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         public virtual extern bool FastOperationCompleteWithDate([System.Runtime.InteropServices.In] int wOrdRef, [System.Runtime.InteropServices.In] int ItemRef, [System.Runtime.InteropServices.In] int variantRef, [System.Runtime.InteropServices.In] double consumpAmount, [System.Runtime.InteropServices.In] double wasteAmount, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] FastRealizeSlipRefLists SlipLists, [System.Runtime.InteropServices.In] DateTime fcDate);
 
         /// <summary>

@@ -7,13 +7,13 @@ namespace UnityObjects
     /// <summary>
     /// COM-imported coclass: instances are created by the COM runtime from the registered GUID, and
     /// every member is dispatched by its DispId, so the DispId values, not the member order or
-    /// names, must match the type library. ClassInterface value 0 means no class interface is
+    /// names, must match the type library. ClassInterfaceType.None means no class interface is
     /// generated; callers reach members through the implemented interfaces.
     /// </summary>
     [ComImport]
-    [TypeLibType(2)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [Guid("72DB412A-6BF5-4920-A002-2AAC679951DF")]
-    [ClassInterface((short) 0)]
+    [ClassInterface(ClassInterfaceType.None)]
     public class UnityApplicationClass : IUnityApplication, UnityApplication
     {
         [DispId(4)]
@@ -130,7 +130,7 @@ namespace UnityObjects
         [DispId(0x2b)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern CrmIntApplication NewMbsCrmIntObj();
-        [TypeLibFunc(0x40), DispId(0x2c), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden), DispId(0x2c), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern bool LoginEx([MarshalAs(UnmanagedType.BStr), In] string UserName, [MarshalAs(UnmanagedType.BStr), In] string Password, [In] int FirmNr, [MarshalAs(UnmanagedType.BStr), In] string key);
         [return: MarshalAs(UnmanagedType.Interface)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

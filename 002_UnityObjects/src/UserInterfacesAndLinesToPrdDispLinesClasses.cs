@@ -3,13 +3,13 @@ namespace UnityObjects {
     
     
     /// <summary>
-    /// TypeLibType 4160 is FDual plus FDispatchable. Every interface marked this way can be called
+    /// Every interface marked FDual and FDispatchable can be called
     /// through both the vtable and IDispatch, so the member order and the DispIds must both match
     /// the type library.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("CDD576F5-EF42-4182-9474-4E9CD432D60E")]
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4160)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IUser : ICollectionItem {
         
         /// <summary>
@@ -41,7 +41,7 @@ namespace UnityObjects {
     
     [System.Runtime.InteropServices.GuidAttribute("5C5ABF50-FFDF-4EEC-A006-D15CB0AFAFE9")]
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4160)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IUserOptions {
         
         /// <summary>
@@ -64,7 +64,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("B041414A-5D06-416D-AEF4-25C083A74F66")]
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4160)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IUsers : ICollection {
         
         /// <summary>
@@ -109,7 +109,7 @@ namespace UnityObjects {
     
     [System.Runtime.InteropServices.GuidAttribute("A32AB9DF-8A65-4128-99BE-E9AE2F3EBB66")]
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4160)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IWareHouse : ICollectionItem {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -123,7 +123,7 @@ namespace UnityObjects {
     
     [System.Runtime.InteropServices.GuidAttribute("49BA2103-5177-4AEB-ADE3-62ADEE0B9117")]
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4160)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IWareHouses : ICollection {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -156,7 +156,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("E2A9B02C-F8AF-4368-8FBA-B9244DCFC359")]
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4160)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IWorkOrdLists {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -169,13 +169,13 @@ namespace UnityObjects {
     }
     
     /// <summary>
-    /// TypeLibType 2 is FCanCreate. ClassInterfaceType.None means no class interface is generated,
+    /// ClassInterfaceType.None means no class interface is generated,
     /// so callers must go through ILines or Lines.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("2CEC70DC-2946-4BAB-8906-8C601391BEAB")]
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class LinesClass : ILines, Lines {
         
         /// <summary>
@@ -270,13 +270,13 @@ namespace UnityObjects {
     }
     
     /// <summary>
-    /// TypeLibType 18 is FCanCreate plus FHidden. The class can be created, but type browsers hide
+    /// The class can be created, but type browsers hide
     /// it. Its DispIds start at 1 and run without gaps, unlike the collection classes.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("89CCA981-208B-11D2-A4E4-008048EE323D")]
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(18)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate | System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
     public class MLibProxyClass : IMLibProxy, MLibProxy {
         
         /// <summary>
@@ -329,7 +329,7 @@ namespace UnityObjects {
     [System.Runtime.InteropServices.GuidAttribute("C0EA3CB4-DC77-4ED4-93F0-92AE2CCF8243")]
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class ObjectsClass : IObjects, Objects {
         
         /// <summary>
@@ -374,7 +374,7 @@ namespace UnityObjects {
     [System.Runtime.InteropServices.GuidAttribute("9E583CAC-8FB5-4828-BA30-AD26345472B6")]
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class OrderClauseClass : IOrderClause, OrderClause {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -404,7 +404,7 @@ namespace UnityObjects {
     [System.Runtime.InteropServices.GuidAttribute("5E3F272A-389B-43E8-9E85-38945F89B24A")]
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class PeriodClass : IPeriod, Period {
         
         /// <summary>
@@ -443,7 +443,7 @@ namespace UnityObjects {
     [System.Runtime.InteropServices.GuidAttribute("6C321BCA-6C16-4B2E-B88A-0D917EB91F29")]
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class PeriodsClass : IPeriods, Periods {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -477,7 +477,7 @@ namespace UnityObjects {
     [System.Runtime.InteropServices.GuidAttribute("25C0BCA8-F96F-460A-B444-976061370BC0")]
     [System.Runtime.InteropServices.ComImportAttribute()]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     public class PrdDispLinesClass : IPrdDispLines, PrdDispLines {
         
         /// <summary>

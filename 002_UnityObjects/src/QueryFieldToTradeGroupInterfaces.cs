@@ -5,7 +5,7 @@ namespace UnityObjects {
     /// on the wrong native slot.
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.Guid("BE9E3572-BD9E-4D50-B1E7-D6910C76C7D0")]
     public interface IQueryField : ICollectionItem {
         
@@ -27,7 +27,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("86EBAB1B-629C-4D6A-BFB1-748E67B0AD1C")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IQueryFields : ICollection {
         /// <summary>
         /// The bool result is the method's retval and is separate from the HRESULT. A false value
@@ -57,7 +57,7 @@ namespace UnityObjects {
     /// takes no arguments and returns nothing.
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.Guid("B482B67A-A5DE-4699-BD9D-C9E9D350C3FB")]
     public interface IRealizedSlips {
         
@@ -75,7 +75,7 @@ namespace UnityObjects {
     /// interfaces are separate COM types and cannot stand in for each other.
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.Guid("718945A0-9A37-40A7-B5A3-16F56C95EAA3")]
     public interface IRefLists {
         
@@ -94,7 +94,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("C330810A-0C2B-4421-B9A1-50E7A9A04259")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IRelations : ICollection {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(503)]
@@ -121,7 +121,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("BC4FF6F6-BB4B-45C5-B05C-DDB5701BF98F")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IRightTreeLists {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(1)]
@@ -138,7 +138,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("3EA46C41-74CF-48B4-9D9E-2416F627F7AF")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IRights {
         /// <summary>
         /// The name is marshaled as a BSTR allocated for the call only. The bool reports whether
@@ -175,7 +175,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("46486FA7-A276-4309-90CD-6C8D670BB9B9")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IRole : ICollectionItem {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(304)]
@@ -197,7 +197,7 @@ namespace UnityObjects {
 
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("BD56A8BB-C910-433E-88F7-A05D50EBBEF3")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface IRoles : ICollection {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -237,7 +237,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("E1F9B457-A617-4BBD-B612-0671377F3A45")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface ISelectClause : ICollection {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(503)]
@@ -264,7 +264,7 @@ namespace UnityObjects {
     }
 
     [System.Runtime.InteropServices.ComImport()]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.Guid("D67B6036-CF21-4D2B-9DAB-F3B76F586E35")]
     public interface IStLnInfoList {
         /// <summary>
@@ -273,12 +273,12 @@ namespace UnityObjects {
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(203)]
-        [System.Runtime.InteropServices.TypeLibFunc(((System.Int16)(64)))]
+        [System.Runtime.InteropServices.TypeLibFunc(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         void Add();
     }
 
     [System.Runtime.InteropServices.ComImport()]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.Guid("BD120D81-F2B6-4F4E-8DC3-BE0F41890CBA")]
     public interface ISuppInfoList {
         /// <summary>
@@ -286,13 +286,13 @@ namespace UnityObjects {
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(203)]
-        [System.Runtime.InteropServices.TypeLibFunc(((System.Int16)(64)))]
+        [System.Runtime.InteropServices.TypeLibFunc(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         void Add();
     }
 
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("349A85CC-47FE-4138-AFCC-F59945A941F8")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface ITable : ICollectionItem {
         /// <summary>
         /// Firm and period numbers are shorts, so they are limited to the 16-bit range. The name
@@ -314,7 +314,7 @@ namespace UnityObjects {
 
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("3EEC2FA7-A2EC-4583-BA00-049073BB92B0")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface ITables : ICollection {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(503)]
@@ -337,7 +337,7 @@ namespace UnityObjects {
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("BBA56F1D-33BD-49A0-842C-999AA3B6EB84")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface ITerminal : ICollectionItem {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(12)]
@@ -350,7 +350,7 @@ namespace UnityObjects {
 
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("8C98F29C-2708-487A-8E23-A8A6BDD66BFD")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface ITerminals : ICollection {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(503)]
@@ -382,7 +382,7 @@ namespace UnityObjects {
 
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("B9BF0030-C3BA-4194-98E2-4EB22657C837")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface ITradeGroup : ICollectionItem {
         /// <summary>
         /// Trade groups expose only Post on the item. Deletion is done through the collection by
@@ -395,7 +395,7 @@ namespace UnityObjects {
 
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("50BB5935-DCB8-4EFF-A621-E34053261EE1")]
-    [System.Runtime.InteropServices.TypeLibType(((System.Int16)(4160)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface ITradeGroups : ICollection {
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]

@@ -5,11 +5,11 @@ using System.Runtime.InteropServices;
 namespace UnityObjects
 {
 	/// <summary>
-	/// Flags 4160 mark this a dual, dispatchable interface. Calls go through the vtable in
+	/// These flags mark this a dual, dispatchable interface. Calls go through the vtable in
 	/// declaration order, so reordering, adding or removing members misbinds every later call. The
 	/// DispIds only govern late-bound calls.
 	/// </summary>
-	[TypeLibType(4160)]
+	[TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
 	[Guid("3A1DB335-35DB-463B-AF5C-6BA2B143E65A")]
 	[ComImport]
 	public interface IQuery
