@@ -59,15 +59,15 @@ namespace FENSAZO
             _sonOkunanVeriBosMu = false;
             _bosVeriSayaci = 0;
             Random random = new Random();
-            string str = string.Empty;
-            int num = 0;
+            string randomSuffix = string.Empty;
+            int i = 0;
             do
             {
-                str += Conversions.ToString(Strings.Chr(random.Next(65, 89)));
-                num = checked(num + 1);
-            } while (num <= 7);
+                randomSuffix += Conversions.ToString(Strings.Chr(random.Next(65, 89)));
+                i = checked(i + 1);
+            } while (i <= 7);
 
-            ClientName = client.Client.RemoteEndPoint.ToString().Remove(client.Client.RemoteEndPoint.ToString().LastIndexOf(":")) + " - " + str;
+            ClientName = client.Client.RemoteEndPoint.ToString().Remove(client.Client.RemoteEndPoint.ToString().LastIndexOf(":")) + " - " + randomSuffix;
             cli = client;
             byte[] buffer = new byte[4097];
             cli.ReceiveBufferSize = 4096;
@@ -94,8 +94,7 @@ namespace FENSAZO
 
         public void OnReadCompleted(IAsyncResult ar)
         {
-            string text = "";
-            string s = "";
+            string endMarker = "";
             try
             {
                 var buffer = (byte[])ar.AsyncState;
@@ -117,11 +116,10 @@ namespace FENSAZO
                     _bosVeriSayaci = 0;
                 }
 
-                s = Encoding.UTF8.GetString(buffer, 0, recsize);
-                recdata += s;
+                recdata += Encoding.UTF8.GetString(buffer, 0, recsize);
                 try
                 {
-                    text = Strings.Split(recdata, "<-end->")[1];
+                    endMarker = Strings.Split(recdata, "<-end->")[1];
                 }
                 catch (Exception projectError)
                 {
@@ -129,7 +127,7 @@ namespace FENSAZO
                     ProjectData.ClearProjectError();
                 }
 
-                if (Operators.CompareString(text, "end", false) == 0)
+                if (Operators.CompareString(endMarker, "end", false) == 0)
                 {
                     string gelendata = Strings.Split(recdata, "<-end->")[0];
                     getdata(gelendata);
@@ -291,23 +289,22 @@ namespace FENSAZO
 
         public void satirfiyatal(string data)
         {
-            long num = 0L;
-            long num2 = 389757696L;
-            string[] source = data.Split('-');
-            List<string> list = Enumerable.ToList(source);
+            long packedDate = 0L;
+            long packedTime = 389757696L;
+            List<string> fields = data.Split('-').ToList();
             try
             {
-                DateTime dateTime = Conversions.ToDate(list[1]);
-                object packed = num;
+                DateTime dateTime = Conversions.ToDate(fields[1]);
+                object packed = packedDate;
                 Module1.LogoApplication.PackDate(dateTime.Day, dateTime.Month, dateTime.Year, ref packed);
-                num = Conversions.ToLong(packed);
-                packed = num2;
+                packedDate = Conversions.ToLong(packed);
+                packed = packedTime;
                 Module1.LogoApplication.PackTime(23, 59, 59, ref packed);
-                num2 = Conversions.ToLong(packed);
+                packedTime = Conversions.ToLong(packed);
                 bool priceFlag;
-                string text = Conversions.ToString(Module1.LogoApplication.GetStockPrice(Conversions.ToInteger(list[0]), 0, checked((int)num), checked((int)num2), Conversions.ToInteger(list[2]), Conversions.ToInteger(list[3]), Conversions.ToDouble(list[4]),
-                    Conversions.ToInteger(list[5]), Conversions.ToShort(list[6]), "", "", out priceFlag));
-                senddata("SATIRFIYATALOK|" + text);
+                string price = Conversions.ToString(Module1.LogoApplication.GetStockPrice(Conversions.ToInteger(fields[0]), 0, checked((int)packedDate), checked((int)packedTime), Conversions.ToInteger(fields[2]), Conversions.ToInteger(fields[3]), Conversions.ToDouble(fields[4]),
+                    Conversions.ToInteger(fields[5]), Conversions.ToShort(fields[6]), "", "", out priceFlag));
+                senddata("SATIRFIYATALOK|" + price);
             }
             catch (Exception projectError)
             {
@@ -320,11 +317,11 @@ namespace FENSAZO
         public void stokfisiisle(string data)
         {
             Module1.erroryaz("stokfisi isleniyor.");
-            object obj = null;
+            object dataObject = null;
             try
             {
-                obj = Module1.LogoApplication.NewDataObject(DataObjectType.doMaterialSlip);
-                NewLateBinding.LateCall(obj, null, "ImportFromXmlStr", new object[]
+                dataObject = Module1.LogoApplication.NewDataObject(DataObjectType.doMaterialSlip);
+                NewLateBinding.LateCall(dataObject, null, "ImportFromXmlStr", new object[]
                 {
                     "MATERIAL_SLIPS",
                     Strings.Trim(data)
@@ -338,45 +335,45 @@ namespace FENSAZO
             }
             try
             {
-                bool flag = Conversions.ToBoolean(NewLateBinding.LateGet(obj, null, "Post", new object[0], null, null, null));
-                string str = "";
-                if (!flag)
+                bool posted = Conversions.ToBoolean(NewLateBinding.LateGet(dataObject, null, "Post", new object[0], null, null, null));
+                string errorText = "";
+                if (!posted)
                 {
-                    if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "0", false))
+                    if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "0", false))
                     {
-                        str = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(obj, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(obj, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
-                        Module1.erroryaz(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("stokfis1- ", NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(obj, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(obj, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n")));
+                        errorText = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(dataObject, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(dataObject, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
+                        Module1.erroryaz(Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject("stokfis1- ", NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(dataObject, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(dataObject, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n")));
                     }
-                    else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
+                    else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
                     {
-                        int num = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
-                        for (int i = 1; i <= num; i = checked(i + 1))
+                        int errorCount = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
+                        for (int i = 1; i <= errorCount; i = checked(i + 1))
                         {
-                            str = Conversions.ToString(Operators.ConcatenateObject(str, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                            errorText = Conversions.ToString(Operators.ConcatenateObject(errorText, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                                 {
                                     i - 1
-                                }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                                }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                             {
                                 i - 1
                             }, null, null, null), null, "Error", new object[0], null, null, null))), "\r\n")));
-                            Module1.erroryaz(Conversions.ToString(Operators.ConcatenateObject(checked(Operators.ConcatenateObject("stokfis1- " + NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                            Module1.erroryaz(Conversions.ToString(Operators.ConcatenateObject(checked(Operators.ConcatenateObject("stokfis1- " + NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                             {
                                 i - 1
-                            }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                            }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                             {
                                 i - 1
                             }, null, null, null), null, "Error", new object[0], null, null, null))), "\r\n")));
                         }
                     }
-                    senddata("STOKFISIERROR|" + str);
+                    senddata("STOKFISIERROR|" + errorText);
                     return;
                 }
-                if (flag)
+                if (posted)
                 {
                     senddata("STOKFISIOK|");
                     return;
                 }
-                senddata("STOKFISIERROR|" + str);
+                senddata("STOKFISIERROR|" + errorText);
             }
             catch (Exception projectError2)
             {
@@ -388,11 +385,11 @@ namespace FENSAZO
 
         public void stokserinoisle(string data)
         {
-            object obj = null;
+            object dataObject = null;
             try
             {
-                obj = Module1.LogoApplication.NewDataObject(DataObjectType.doSerialLot);
-                NewLateBinding.LateCall(obj, null, "ImportFromXmlStr", new object[]
+                dataObject = Module1.LogoApplication.NewDataObject(DataObjectType.doSerialLot);
+                NewLateBinding.LateCall(dataObject, null, "ImportFromXmlStr", new object[]
                 {
                     "SERIAL_LOT_RECORDS",
                     Strings.Trim(data)
@@ -406,39 +403,39 @@ namespace FENSAZO
             }
             try
             {
-                bool flag = Conversions.ToBoolean(NewLateBinding.LateGet(obj, null, "Post", new object[0], null, null, null));
-                string str = "";
-                if (!flag)
+                bool posted = Conversions.ToBoolean(NewLateBinding.LateGet(dataObject, null, "Post", new object[0], null, null, null));
+                string errorText = "";
+                if (!posted)
                 {
-                    if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "0", false))
+                    if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "0", false))
                     {
-                        if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "8", false))
+                        if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "8", false))
                         {
-                            str = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(obj, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(obj, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
+                            errorText = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(dataObject, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(dataObject, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
                         }
                     }
-                    else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
+                    else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
                     {
-                        int num = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
-                        for (int i = 1; i <= num; i = checked(i + 1))
+                        int errorCount = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
+                        for (int i = 1; i <= errorCount; i = checked(i + 1))
                         {
-                            str = Conversions.ToString(Operators.ConcatenateObject(str, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                            errorText = Conversions.ToString(Operators.ConcatenateObject(errorText, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                             {
                                 i - 1
-                            }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                            }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                         {
                             i - 1
                         }, null, null, null), null, "Error", new object[0], null, null, null))), "\r\n")));
                         }
                     }
 
-                    if (Operators.CompareString(str, "", false) == 0)
+                    if (Operators.CompareString(errorText, "", false) == 0)
                     {
                         senddata("STOKSERINOOK|");
                     }
                     else
                     {
-                        senddata("STOKSERINOERROR|" + str);
+                        senddata("STOKSERINOERROR|" + errorText);
                     }
                 }
                 else
@@ -456,14 +453,13 @@ namespace FENSAZO
 
         public void stokfisgerial(string data)
         {
-            object obj = null;
-            string[] source = data.Split('-');
-            List<string> list = Enumerable.ToList(source);
-            bool flag;
-            string text = "";
+            object dataObject = null;
+            List<string> references = data.Split('-').ToList();
+            bool deleted;
+            string errorText = "";
             try
             {
-                obj = Module1.LogoApplication.NewDataObject(DataObjectType.doMaterialSlip);
+                dataObject = Module1.LogoApplication.NewDataObject(DataObjectType.doMaterialSlip);
             }
             catch (Exception projectError)
             {
@@ -473,49 +469,49 @@ namespace FENSAZO
             }
             try
             {
-                int num = checked(list.Count - 1);
-                for (int i = 0; i <= num; i = checked(i + 1))
+                int lastIndex = checked(references.Count - 1);
+                for (int i = 0; i <= lastIndex; i = checked(i + 1))
                 {
-                    object[] array = new object[]
+                    object[] deleteArgs = new object[]
                     {
-                        list[i]
+                        references[i]
                     };
-                    bool[] array2 = new bool[]
+                    bool[] copyBack = new bool[]
                     {
                         true
                     };
-                    object obj2 = NewLateBinding.LateGet(obj, null, "Delete", array, null, null, array2);
-                    if (array2[0])
+                    object deleteResult = NewLateBinding.LateGet(dataObject, null, "Delete", deleteArgs, null, null, copyBack);
+                    if (copyBack[0])
                     {
-                        list[i] = (string)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(array[0]), typeof(string));
+                        references[i] = (string)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(deleteArgs[0]), typeof(string));
                     }
-                    flag = Conversions.ToBoolean(obj2);
+                    deleted = Conversions.ToBoolean(deleteResult);
                 }
-                if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "0", false))
+                if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "0", false))
                 {
-                    text = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(obj, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(obj, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
+                    errorText = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(dataObject, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(dataObject, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
                 }
-                else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
+                else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
                 {
-                    int num2 = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
-                    for (int j = 1; j <= num2; j = checked(j + 1))
+                    int errorCount = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
+                    for (int j = 1; j <= errorCount; j = checked(j + 1))
                     {
-                        text = Conversions.ToString(Operators.ConcatenateObject(text, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                        errorText = Conversions.ToString(Operators.ConcatenateObject(errorText, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                         {
                             j - 1
-                        }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                        }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                     {
                         j - 1
                     }, null, null, null), null, "Error", new object[0], null, null, null))), "\r\n")));
                     }
                 }
-                if (Operators.CompareString(text, "", false) == 0)
+                if (Operators.CompareString(errorText, "", false) == 0)
                 {
                     senddata("STOKFISGERIALOK|");
                 }
                 else
                 {
-                    senddata("STOKFISGERIALERROR|" + text);
+                    senddata("STOKFISGERIALERROR|" + errorText);
                 }
             }
             catch (Exception projectError2)
@@ -528,11 +524,11 @@ namespace FENSAZO
 
         public void muhasebefisiisle(string data)
         {
-            object obj = null;
+            object dataObject = null;
             try
             {
-                obj = Module1.LogoApplication.NewDataObject(DataObjectType.doGLVoucher);
-                NewLateBinding.LateCall(obj, null, "ImportFromXmlStr", new object[]
+                dataObject = Module1.LogoApplication.NewDataObject(DataObjectType.doGLVoucher);
+                NewLateBinding.LateCall(dataObject, null, "ImportFromXmlStr", new object[]
                 {
                     "GL_VOUCHERS",
                     Strings.Trim(data)
@@ -546,37 +542,37 @@ namespace FENSAZO
             }
             try
             {
-                bool flag = Conversions.ToBoolean(NewLateBinding.LateGet(obj, null, "Post", new object[0], null, null, null));
-                string str = "";
-                if (!flag)
+                bool posted = Conversions.ToBoolean(NewLateBinding.LateGet(dataObject, null, "Post", new object[0], null, null, null));
+                string errorText = "";
+                if (!posted)
                 {
-                    if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "0", false))
+                    if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "0", false))
                     {
-                        str = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(obj, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(obj, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
+                        errorText = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(dataObject, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(dataObject, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
                     }
-                    else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
+                    else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
                     {
-                        int num = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
-                        for (int i = 1; i <= num; i = checked(i + 1))
+                        int errorCount = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
+                        for (int i = 1; i <= errorCount; i = checked(i + 1))
                         {
-                            str = Conversions.ToString(Operators.ConcatenateObject(str, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                            errorText = Conversions.ToString(Operators.ConcatenateObject(errorText, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                             {
                                 i - 1
-                            }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                            }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                         {
                             i - 1
                         }, null, null, null), null, "Error", new object[0], null, null, null))), "\r\n")));
                         }
                     }
-                    senddata("MUHASEBEFISIERROR|" + str);
+                    senddata("MUHASEBEFISIERROR|" + errorText);
                     return;
                 }
-                if (flag)
+                if (posted)
                 {
                     senddata("MUHASEBEFISIOK|");
                     return;
                 }
-                senddata("MUHASEBEFISIERROR|" + str);
+                senddata("MUHASEBEFISIERROR|" + errorText);
             }
             catch (Exception projectError2)
             {
@@ -588,14 +584,13 @@ namespace FENSAZO
 
         public void muhasebefisgerial(string data)
         {
-            object obj = null;
-            string[] source = data.Split('-');
-            List<string> list = Enumerable.ToList(source);
-            bool flag;
-            string text = "";
+            object dataObject = null;
+            List<string> references = data.Split('-').ToList();
+            bool deleted;
+            string errorText = "";
             try
             {
-                obj = Module1.LogoApplication.NewDataObject(DataObjectType.doGLVoucher);
+                dataObject = Module1.LogoApplication.NewDataObject(DataObjectType.doGLVoucher);
             }
             catch (Exception projectError)
             {
@@ -605,49 +600,49 @@ namespace FENSAZO
             }
             try
             {
-                int num = checked(list.Count - 1);
-                for (int i = 0; i <= num; i = checked(i + 1))
+                int lastIndex = checked(references.Count - 1);
+                for (int i = 0; i <= lastIndex; i = checked(i + 1))
                 {
-                    object[] array = new object[]
+                    object[] deleteArgs = new object[]
                     {
-                        list[i]
+                        references[i]
                     };
-                    bool[] array2 = new bool[]
+                    bool[] copyBack = new bool[]
                     {
                         true
                     };
-                    object obj2 = NewLateBinding.LateGet(obj, null, "Delete", array, null, null, array2);
-                    if (array2[0])
+                    object deleteResult = NewLateBinding.LateGet(dataObject, null, "Delete", deleteArgs, null, null, copyBack);
+                    if (copyBack[0])
                     {
-                        list[i] = (string)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(array[0]), typeof(string));
+                        references[i] = (string)Conversions.ChangeType(RuntimeHelpers.GetObjectValue(deleteArgs[0]), typeof(string));
                     }
-                    flag = Conversions.ToBoolean(obj2);
+                    deleted = Conversions.ToBoolean(deleteResult);
                 }
-                if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "0", false))
+                if (Operators.ConditionalCompareObjectNotEqual(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "0", false))
                 {
-                    text = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(obj, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(obj, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(obj, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
+                    errorText = Conversions.ToString(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(NewLateBinding.LateGet(dataObject, null, "ErrorCode", new object[0], null, null, null), "- "), NewLateBinding.LateGet(dataObject, null, "ErrorDesc", new object[0], null, null, null)), "- "), NewLateBinding.LateGet(dataObject, null, "DBErrorDesc", new object[0], null, null, null)), "\r\n"));
                 }
-                else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
+                else if (Operators.ConditionalCompareObjectGreater(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null), 0, false))
                 {
-                    int num2 = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
-                    for (int j = 1; j <= num2; j = checked(j + 1))
+                    int errorCount = Conversions.ToInteger(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Count", new object[0], null, null, null));
+                    for (int j = 1; j <= errorCount; j = checked(j + 1))
                     {
-                        text = Conversions.ToString(Operators.ConcatenateObject(text, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                        errorText = Conversions.ToString(Operators.ConcatenateObject(errorText, Operators.ConcatenateObject(checked(Operators.ConcatenateObject(NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                         {
                             j - 1
-                        }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(obj, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
+                        }, null, null, null), null, "ID", new object[0], null, null, null).ToString() + "- ", NewLateBinding.LateGet(NewLateBinding.LateGet(NewLateBinding.LateGet(dataObject, null, "ValidateErrors", new object[0], null, null, null), null, "Item", new object[]
                     {
                         j - 1
                     }, null, null, null), null, "Error", new object[0], null, null, null))), "\r\n")));
                     }
                 }
-                if (Operators.CompareString(text, "", false) == 0)
+                if (Operators.CompareString(errorText, "", false) == 0)
                 {
                     senddata("MUHASEBEFISIGERIALOK|");
                 }
                 else
                 {
-                    senddata("MUHASEBEFISIGERIALERROR|" + text);
+                    senddata("MUHASEBEFISIGERIALERROR|" + errorText);
                 }
             }
             catch (Exception projectError2)

@@ -1,6 +1,3 @@
-using System;
-using System.Text;
-
 namespace FENSAZO
 {
     using System.Text;
@@ -9,9 +6,7 @@ namespace FENSAZO
     using Microsoft.VisualBasic.CompilerServices;
     using System.Runtime.InteropServices;
     using Strings = Microsoft.VisualBasic.Strings;
-    using System;
     using System.Linq;
-    using System.Text;
 
     [StandardModule]
     internal sealed class Module1
@@ -36,10 +31,9 @@ namespace FENSAZO
         {
             try
             {
-                int Ret;
                 StringBuilder temp = new StringBuilder(1024);
                 string sDef = "";
-                Ret = GetPrivateProfileString(ref iSection, ref iKeyName, ref sDef, temp, temp.Capacity, ref iFileName);
+                GetPrivateProfileString(ref iSection, ref iKeyName, ref sDef, temp, temp.Capacity, ref iFileName);
                 return temp.ToString();
             }
             catch (Exception ex)
@@ -53,7 +47,7 @@ namespace FENSAZO
         {
             try
             {
-                string Result = Conversions.ToString(WritePrivateProfileString(ref iSection, ref iKeyName, ref iNewString, ref iFileName));
+                WritePrivateProfileString(ref iSection, ref iKeyName, ref iNewString, ref iFileName);
             }
             catch (Exception ex)
             {

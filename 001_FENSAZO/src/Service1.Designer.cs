@@ -15,12 +15,6 @@ using UnityObjects;
 
 namespace FENSAZO
 {
-    using System;
-
-
-
-
-
     [DesignerGenerated()]
     public class Service1 : ServiceBase
     {
