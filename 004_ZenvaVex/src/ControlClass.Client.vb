@@ -9,13 +9,10 @@ Partial Public Class ControlClass
     Public Event ConnectionClose()
     Public Event ConnectionError(ErrorStr As String)
 
-    Dim replymessage As String = ""
     Public ErrorString As String = ""
     Dim waitsleep As Boolean = False
     Dim waitsleepStr As String = ""
     Public ReceivedData As Byte()
-
-    Dim bekle As Boolean
 
     Public Function Connection(ip As String, Port As String) As Boolean
         Try
@@ -88,7 +85,6 @@ Partial Public Class ControlClass
     End Sub
 
     Public Function LogoObjectControl(ControlType As LogoObjectControlType, DataType As ObjectDataObjectType, Data As Byte()) As Boolean
-        Dim rtr As Boolean = False
         ErrorString = ""
 
         waitsleep = True
@@ -113,13 +109,12 @@ Partial Public Class ControlClass
     End Function
 
     Public Function LogoObjectGetStockPrice(fiyattipi1 As Fiyattipi, logomalzemeref As String, tarih As String, ambar As String, miktar As String, birimref As String, isyeri As String) As Boolean
-        Dim rtr As Boolean = False
         ErrorString = ""
         waitsleep = True
-        Dim gidecekJSON = "<#>" & fiyattipi1 & "<#>" & logomalzemeref & "<#>" & tarih & "<#>" & ambar & "<#>" & miktar & "<#>" & birimref & "<#>" & isyeri & "<#>"
+        Dim gidecekVeri = "<#>" & fiyattipi1 & "<#>" & logomalzemeref & "<#>" & tarih & "<#>" & ambar & "<#>" & miktar & "<#>" & birimref & "<#>" & isyeri & "<#>"
 
         scClient.Send("LogoObject|" & LogoObjectControlType.LogoObject_GetStockPrice & "||")
-        Dim giden = CompressModule.CompressByte(System.Text.Encoding.UTF8.GetBytes(gidecekJSON))
+        Dim giden = CompressModule.CompressByte(System.Text.Encoding.UTF8.GetBytes(gidecekVeri))
         scClient.Send(giden, 0, giden.Length)
 
         Do While (waitsleep)
@@ -184,10 +179,10 @@ Partial Public Class ControlClass
     End Function
 
     Public Function DataFirmaDonemWrite(server As String, Sqldatabase As String, SolretorSqldatabase As String, SqlKullanıcı As String, SqlSifre As String, sorgufirmalı As String, sorgufirmalıdonemlı As String, sorgufirmalıdonemlıwiev As String, Optional objcekCheckState As String = "", Optional ProgramBilgileriFirma As String = "") As Boolean
-        Dim gidecekJSON = "<#>" & server & "<#>" & Sqldatabase & "<#>" & SolretorSqldatabase & "<#>" & SqlKullanıcı & "<#>" & SqlSifre & "<#>" & sorgufirmalı & "<#>" & sorgufirmalıdonemlı & "<#>" & sorgufirmalıdonemlıwiev & "<#>" & objcekCheckState & "<#>" & ProgramBilgileriFirma & "<#>"
+        Dim gidecekVeri = "<#>" & server & "<#>" & Sqldatabase & "<#>" & SolretorSqldatabase & "<#>" & SqlKullanıcı & "<#>" & SqlSifre & "<#>" & sorgufirmalı & "<#>" & sorgufirmalıdonemlı & "<#>" & sorgufirmalıdonemlıwiev & "<#>" & objcekCheckState & "<#>" & ProgramBilgileriFirma & "<#>"
         ErrorString = ""
         waitsleep = True
-        scClient.Send("DataFirmaDonemWrite|" & gidecekJSON & "||")
+        scClient.Send("DataFirmaDonemWrite|" & gidecekVeri & "||")
 
         Dim gidecek = CompressModule.CompressByte(System.Text.Encoding.UTF8.GetBytes(""))
         scClient.Send(gidecek, 0, gidecek.Length)
