@@ -24,11 +24,10 @@ ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Function ReadINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iFileName As String)
         Try
             Dim Value As StringBuilder = New StringBuilder(1024)
-            Dim result As Integer
             Dim GetString As String = ""
             'Get the value of a particular entry in the INI File for given
             'section.
-            result = GetPrivateProfileString(iSection, iKeyName, GetString, Value, Value.Capacity, iFileName)
+            GetPrivateProfileString(iSection, iKeyName, GetString, Value, Value.Capacity, iFileName)
             ReadINI = Value.ToString
         Catch ex As Exception
             'Display the error in message box.
@@ -41,8 +40,7 @@ ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Sub WriteINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iNewString As String, ByVal iFileName As String)
         Try
             ' Write a particular entry in an INI file.
-            Dim result As String
-            result = WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
+            WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
         Catch ex As Exception
         End Try
     End Sub
