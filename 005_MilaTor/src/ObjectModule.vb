@@ -26,12 +26,10 @@ Module ObjectModule
     Public Function ReadINI(iSection As String, iKeyName As String, iFileName As String)
         Try
 
-            Dim nSize As Integer, i As Integer
             Dim TempString As New StringBuilder(1024)
             Dim sDefault As String = ""
-            nSize = GetPrivateProfileString(iSection, iKeyName, sDefault, TempString, TempString.Capacity, iFileName)
-            Dim DataString As String = TempString.ToString
-            ReadINI = DataString
+            GetPrivateProfileString(iSection, iKeyName, sDefault, TempString, TempString.Capacity, iFileName)
+            ReadINI = TempString.ToString
         Catch ex As Exception
             MsgBox(ex.Message)
             ReadINI = Nothing
@@ -43,7 +41,7 @@ Module ObjectModule
     ''' </summary>
     Public Sub WriteINI(iSection As String, iKeyName As String, iNewString As String, iFileName As String)
         Try
-            Dim temp As String = WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
+            WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
         Catch
 
         End Try
