@@ -7,7 +7,7 @@ Partial Public Class LogoManualClass
         Dim logofarkveritabani As String
         Dim kullanici As String
         Dim sifre As String
-        Dim ekparametre As String
+        Dim objecttip As String
         Dim logoveritabani As String
         Dim logosirket As String
         Dim logodonem As String
@@ -16,7 +16,7 @@ Partial Public Class LogoManualClass
         logofarkveritabani = Split(arg2, "<#>")(2)
         kullanici = Split(arg2, "<#>")(3)
         sifre = Split(arg2, "<#>")(4)
-        ekparametre = Split(arg2, "<#>")(6)
+        objecttip = Split(arg2, "<#>")(6)
         logoveritabani = Split(arg2, "<#>")(7)
         logosirket = Split(arg2, "<#>")(8)
         logodonem = Split(arg2, "<#>")(9)

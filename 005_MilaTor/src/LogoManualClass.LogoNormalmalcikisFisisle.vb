@@ -17,10 +17,10 @@ Partial Public Class LogoManualClass
 
 
         Dim sunucuadi As String = Split(arg2, "<#>")(1)
-        Dim sqlinfo As String = Split(arg2, "<#>")(2)
+        Dim sqldatabase As String = Split(arg2, "<#>")(2)
         Dim kullaniciadi As String = Split(arg2, "<#>")(3)
         Dim sifre As String = Split(arg2, "<#>")(4)
-        Dim version As String = Split(arg2, "<#>")(6)
+        Dim objecttip As String = Split(arg2, "<#>")(6)
         Dim veritabani As String = Split(arg2, "<#>")(7)
         Dim firmano As String = Split(arg2, "<#>")(8)
         Dim donemno As String = Split(arg2, "<#>")(9)
@@ -61,7 +61,7 @@ Partial Public Class LogoManualClass
         Dim totalmiktarkontrol As Integer = 0
         SqlcomutilConfig.Connection = Sqlcon
         SqlcomutilConfig.Parameters.AddWithValue("@id", If(id, ""))
-        SqlcomutilConfig.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR FROM " & sqlinfo & "..KMCTRANS WHERE TRACKTYPE IN(1,2) AND FISREF=@id"
+        SqlcomutilConfig.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR FROM " & sqldatabase & "..KMCTRANS WHERE TRACKTYPE IN(1,2) AND FISREF=@id"
         objDr = SqlcomutilConfig.ExecuteReader()
         While objDr.Read
             If CDbl(objDr("MIKTAR")) <= 0 Then
@@ -84,7 +84,7 @@ Partial Public Class LogoManualClass
         Try
 
             SqlcomutilConfig.Connection = Sqlcon
-            SqlcomutilConfig.CommandText = "Select * FROM " & sqlinfo & "..KMCFIS WHERE ID=@id"
+            SqlcomutilConfig.CommandText = "Select * FROM " & sqldatabase & "..KMCFIS WHERE ID=@id"
             objDr = SqlcomutilConfig.ExecuteReader()
 
             While objDr.Read
@@ -140,7 +140,7 @@ Partial Public Class LogoManualClass
         dt.Columns.Add("SIPREF", Type.GetType("System.Double")).DefaultValue = "0" ' column oluştur.
 
         SqlcomutilConfig.Connection = Sqlcon
-        SqlcomutilConfig.CommandText = "Select * FROM " & sqlinfo & "..KMCTRANS WHERE FISREF=@id"
+        SqlcomutilConfig.CommandText = "Select * FROM " & sqldatabase & "..KMCTRANS WHERE FISREF=@id"
         objDr = SqlcomutilConfig.ExecuteReader()
         dt.Load(objDr)
         objDr.Close()
@@ -160,7 +160,7 @@ Partial Public Class LogoManualClass
         dt2.Columns.Add("IORN", Type.GetType("System.Double")).DefaultValue = "0" ' column oluştur.
         dt2.Columns.Add("ITUT", Type.GetType("System.Double")).DefaultValue = "0" ' column oluştur.
         SqlcomutilConfig.Connection = Sqlcon
-        SqlcomutilConfig.CommandText = "Select * FROM " & sqlinfo & "..KMCIND WHERE FREF=@id"
+        SqlcomutilConfig.CommandText = "Select * FROM " & sqldatabase & "..KMCIND WHERE FREF=@id"
         objDr = SqlcomutilConfig.ExecuteReader()
         dt2.Load(objDr)
         objDr.Close()
@@ -205,7 +205,7 @@ Partial Public Class LogoManualClass
         Try
 
             SqlcomutilConfig.Connection = Sqlcon
-            SqlcomutilConfig.CommandText = "Select * FROM " & sqlinfo & "..KMCFIS WHERE ID=@id"
+            SqlcomutilConfig.CommandText = "Select * FROM " & sqldatabase & "..KMCFIS WHERE ID=@id"
             objDr = SqlcomutilConfig.ExecuteReader()
 
             While objDr.Read
@@ -584,7 +584,7 @@ Partial Public Class LogoManualClass
             sayac = 0
 
             SqlcomutilConfig.Connection = Sqlcon
-            SqlcomutilConfig.CommandText = "SELECT * FROM " & sqlinfo & "..DEPOSERILOT WHERE PLACE='3' AND DTRANSREF='" & dt.Rows(i)("ID") & "'"
+            SqlcomutilConfig.CommandText = "SELECT * FROM " & sqldatabase & "..DEPOSERILOT WHERE PLACE='3' AND DTRANSREF='" & dt.Rows(i)("ID") & "'"
             objDr = SqlcomutilConfig.ExecuteReader()
             While objDr.Read
                 dataserilist.Add(objDr("SLTRANSREF"))
@@ -759,7 +759,7 @@ Partial Public Class LogoManualClass
         Next
 
         SqlcomutilConfig.Connection = Sqlcon
-        SqlcomutilConfig.CommandText = "UPDATE " & sqlinfo & "..KMCFIS SET DRM='1',LFREF='" & gidfinal & "' WHERE ID=@id"
+        SqlcomutilConfig.CommandText = "UPDATE " & sqldatabase & "..KMCFIS SET DRM='1',LFREF='" & gidfinal & "' WHERE ID=@id"
 
         SqlcomutilConfig.ExecuteNonQuery()
 

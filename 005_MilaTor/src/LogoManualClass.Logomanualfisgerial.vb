@@ -15,13 +15,13 @@ Partial Public Class LogoManualClass
     Function Logomanualfisgerial(ByVal arg2 As String, ByVal id As String) As String
         ' arg2 must hold at least ten "<#>"-separated fields. Fields 0 and 5 are not read here.
         Dim sqlServerName As String = Split(arg2, "<#>", , CompareMethod.Binary)(1)
-        Dim TigerDataBase As String = Split(arg2, "<#>", , CompareMethod.Binary)(2)
+        Dim sqldatabase As String = Split(arg2, "<#>", , CompareMethod.Binary)(2)
         Dim sqlkulad As String = Split(arg2, "<#>", , CompareMethod.Binary)(3)
         Dim sqlparola As String = Split(arg2, "<#>", , CompareMethod.Binary)(4)
-        Dim _LogoDataBase As String = Split(arg2, "<#>", , CompareMethod.Binary)(6)
-        Dim _LOGOID As String = Split(arg2, "<#>", , CompareMethod.Binary)(7)
-        Dim _LogoFRM As String = Split(arg2, "<#>", , CompareMethod.Binary)(8)
-        Dim _LogoFIRM As String = Split(arg2, "<#>", , CompareMethod.Binary)(9)
+        Dim objecttip As String = Split(arg2, "<#>", , CompareMethod.Binary)(6)
+        Dim logoveritabani As String = Split(arg2, "<#>", , CompareMethod.Binary)(7)
+        Dim logosirket As String = Split(arg2, "<#>", , CompareMethod.Binary)(8)
+        Dim logodonem As String = Split(arg2, "<#>", , CompareMethod.Binary)(9)
         Dim SqlComL As New SqlCommand
         Using SqlConL As New SqlConnection
         Dim SqlComLL As New SqlCommand
@@ -55,7 +55,7 @@ Partial Public Class LogoManualClass
         ' @id stays on SqlComL and is reused by the UPDATE below, so this command's parameters
         ' must not be cleared.
         SqlComL.Parameters.AddWithValue("@id", If(id, ""))
-        SqlComL.CommandText = "Select LFREF FROM " & QuoteName(TigerDataBase) & "..DEPOTRANSFIS WHERE ID=@id"
+        SqlComL.CommandText = "Select LFREF FROM " & QuoteName(sqldatabase) & "..DEPOTRANSFIS WHERE ID=@id"
         SqlReaderL = SqlComL.ExecuteReader
         ' If several rows match, the last LFREF read wins.
         While SqlReaderL.Read
@@ -96,7 +96,7 @@ Partial Public Class LogoManualClass
             ' The keys are collected and the reader closed before any delete runs. The connection
             ' string does not enable multiple active result sets, so a second command cannot run
             ' while a reader is open.
-            SqlComLL.CommandText = "SELECT LOGICALREF FROM " & QuoteName(_LOGOID) & ".." & QuoteName(_LogoFIRM & "_SLTRANS") & " WHERE STFICHEREF=@lfref"
+            SqlComLL.CommandText = "SELECT LOGICALREF FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_SLTRANS") & " WHERE STFICHEREF=@lfref"
             SqlReaderL = SqlComLL.ExecuteReader
             While SqlReaderL.Read
                 stranslist.Add(SqlReaderL("LOGICALREF"))
@@ -106,7 +106,7 @@ Partial Public Class LogoManualClass
                 SqlComLL.Connection = SqlConL
                 SqlComLL.Parameters.Clear()
                 SqlComLL.Parameters.AddWithValue("@ref", stranslist.Item(i).ToString)
-                SqlComLL.CommandText = "DELETE FROM " & QuoteName(_LOGOID) & ".." & QuoteName(_LogoFIRM & "_SLTRANS") & " WHERE LOGICALREF=@ref"
+                SqlComLL.CommandText = "DELETE FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_SLTRANS") & " WHERE LOGICALREF=@ref"
                 SqlComLL.ExecuteNonQuery()
             Next
 
@@ -114,7 +114,7 @@ Partial Public Class LogoManualClass
             SqlComLL.Connection = SqlConL
             SqlComLL.Parameters.Clear()
             SqlComLL.Parameters.AddWithValue("@lfref", Lfref)
-            SqlComLL.CommandText = "SELECT LOGICALREF FROM " & QuoteName(_LOGOID) & ".." & QuoteName(_LogoFIRM & "_STLINE") & " WHERE STFICHEREF=@lfref"
+            SqlComLL.CommandText = "SELECT LOGICALREF FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_STLINE") & " WHERE STFICHEREF=@lfref"
             SqlReaderL = SqlComLL.ExecuteReader
             While SqlReaderL.Read
                 stlinelist.Add(SqlReaderL("LOGICALREF"))
@@ -124,7 +124,7 @@ Partial Public Class LogoManualClass
                 SqlComLL.Connection = SqlConL
                 SqlComLL.Parameters.Clear()
                 SqlComLL.Parameters.AddWithValue("@ref", stlinelist.Item(i).ToString)
-                SqlComLL.CommandText = "DELETE FROM " & QuoteName(_LOGOID) & ".." & QuoteName(_LogoFIRM & "_STLINE") & " WHERE LOGICALREF=@ref"
+                SqlComLL.CommandText = "DELETE FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_STLINE") & " WHERE LOGICALREF=@ref"
                 SqlComLL.ExecuteNonQuery()
             Next
 
@@ -132,13 +132,13 @@ Partial Public Class LogoManualClass
             SqlComLL.Connection = SqlConL
             SqlComLL.Parameters.Clear()
             SqlComLL.Parameters.AddWithValue("@lfref", Lfref)
-            SqlComLL.CommandText = "DELETE FROM " & QuoteName(_LOGOID) & ".." & QuoteName(_LogoFIRM & "_STFICHE") & " WHERE LOGICALREF=@lfref"
+            SqlComLL.CommandText = "DELETE FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_STFICHE") & " WHERE LOGICALREF=@lfref"
             SqlComLL.ExecuteNonQuery()
 
             SqlComL.Connection = SqlConL
             ' This runs inside the same transaction, so the status change commits or rolls back
             ' together with the deletes.
-            SqlComL.CommandText = "UPDATE " & QuoteName(TigerDataBase) & "..DEPOTRANSFIS SET ONAY='4',LFREF='0' WHERE ID=@id"
+            SqlComL.CommandText = "UPDATE " & QuoteName(sqldatabase) & "..DEPOTRANSFIS SET ONAY='4',LFREF='0' WHERE ID=@id"
             SqlComL.ExecuteNonQuery()
 
             SqlComLL.Connection = SqlConL

@@ -11,13 +11,13 @@ Partial Public Class LogoManualClass
         ' is outside any Try, so a short string throws to the caller.
         Dim dataarray() As String = Split(arg2, "<#>")
         Dim ipadresi As String = dataarray(1)
-        Dim sirketno As String = dataarray(2)
+        Dim sqldatabase As String = dataarray(2)
         Dim sqluser As String = dataarray(3)
         Dim sqlpass As String = dataarray(4)
-        Dim logosirketno As String = dataarray(6)
-        Dim logodonemno As String = dataarray(7)
-        Dim ekbilgi As String = dataarray(8)
-        Dim logotabloonek As String = dataarray(9)
+        Dim objecttip As String = dataarray(6)
+        Dim logoveritabani As String = dataarray(7)
+        Dim logosirket As String = dataarray(8)
+        Dim logodonem As String = dataarray(9)
         Dim sqlcommandstr As String
         Dim sqlcommand As New SqlClient.SqlCommand
         Using sqlbaglan As New SqlClient.SqlConnection
@@ -43,7 +43,7 @@ Partial Public Class LogoManualClass
         Dim sqldr As SqlDataReader
         Dim logoref As String = ""
         sqlcommand.Connection = sqlbaglan
-        sqlcommand.CommandText = "Select LFREF FROM " & sqlad(sirketno) & "..KMCFIS WHERE ID=@id"
+        sqlcommand.CommandText = "Select LFREF FROM " & QuoteName(sqldatabase) & "..KMCFIS WHERE ID=@id"
         sqlcommand.Parameters.AddWithValue("@id", id)
         sqldr = sqlcommand.ExecuteReader
         ' If several rows share the ID, the last LFREF read wins. No row leaves logoref empty and
@@ -76,8 +76,8 @@ Partial Public Class LogoManualClass
             sqlcommand1.Connection = sqlbaglan
             sqlcommand1.Parameters.Clear()
             ' The database name comes from the period field and the table name is the prefix plus
-            ' "_SLTRANS", both bracket-quoted by sqlad.
-            sqlcommand1.CommandText = "SELECT LOGICALREF FROM " & sqlad(logodonemno) & ".." & sqlad(logotabloonek & "_SLTRANS") & " WHERE STFICHEREF=@ref"
+            ' "_SLTRANS", both bracket-quoted by QuoteName.
+            sqlcommand1.CommandText = "SELECT LOGICALREF FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_SLTRANS") & " WHERE STFICHEREF=@ref"
             sqlcommand1.Parameters.AddWithValue("@ref", logoref)
             ' The reader is drained into a list and closed before any DELETE, because a connection
             ' without MARS cannot run another command while a reader is open.
@@ -91,14 +91,14 @@ Partial Public Class LogoManualClass
             For i = 0 To idlistesi.Count - 1
                 sqlcommand1.Connection = sqlbaglan
                 sqlcommand1.Parameters.Clear()
-                sqlcommand1.CommandText = "DELETE FROM " & sqlad(logodonemno) & ".." & sqlad(logotabloonek & "_SLTRANS") & " WHERE LOGICALREF=@ref"
+                sqlcommand1.CommandText = "DELETE FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_SLTRANS") & " WHERE LOGICALREF=@ref"
                 sqlcommand1.Parameters.AddWithValue("@ref", idlistesi(i).ToString)
                 sqlcommand1.ExecuteNonQuery()
             Next
             Dim lineidlistesi As New List(Of String)
             sqlcommand1.Connection = sqlbaglan
             sqlcommand1.Parameters.Clear()
-            sqlcommand1.CommandText = "SELECT LOGICALREF FROM " & sqlad(logodonemno) & ".." & sqlad(logotabloonek & "_STLINE") & " WHERE STFICHEREF=@ref"
+            sqlcommand1.CommandText = "SELECT LOGICALREF FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_STLINE") & " WHERE STFICHEREF=@ref"
             sqlcommand1.Parameters.AddWithValue("@ref", logoref)
             sqldr = sqlcommand1.ExecuteReader
             While sqldr.Read
@@ -108,17 +108,17 @@ Partial Public Class LogoManualClass
             For i = 0 To lineidlistesi.Count - 1
                 sqlcommand1.Connection = sqlbaglan
                 sqlcommand1.Parameters.Clear()
-                sqlcommand1.CommandText = "DELETE FROM " & sqlad(logodonemno) & ".." & sqlad(logotabloonek & "_STLINE") & " WHERE LOGICALREF=@ref"
+                sqlcommand1.CommandText = "DELETE FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_STLINE") & " WHERE LOGICALREF=@ref"
                 sqlcommand1.Parameters.AddWithValue("@ref", lineidlistesi(i).ToString)
                 sqlcommand1.ExecuteNonQuery()
             Next
             sqlcommand1.Connection = sqlbaglan
             sqlcommand1.Parameters.Clear()
-            sqlcommand1.CommandText = "DELETE FROM " & sqlad(logodonemno) & ".." & sqlad(logotabloonek & "_STFICHE") & " WHERE LOGICALREF=@ref"
+            sqlcommand1.CommandText = "DELETE FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_STFICHE") & " WHERE LOGICALREF=@ref"
             sqlcommand1.Parameters.AddWithValue("@ref", logoref)
             sqlcommand1.ExecuteNonQuery()
             ' sqlcommand still carries @id; the slip's status goes back in the same transaction.
-            sqlcommand.CommandText = "UPDATE " & sqlad(sirketno) & "..KMCFIS SET DRM='0',LFREF='0' WHERE ID=@id"
+            sqlcommand.CommandText = "UPDATE " & QuoteName(sqldatabase) & "..KMCFIS SET DRM='0',LFREF='0' WHERE ID=@id"
             sqlcommand.ExecuteNonQuery()
             sqlcommand1.Connection = sqlbaglan
             sqlcommand1.Parameters.Clear()
@@ -145,13 +145,13 @@ Partial Public Class LogoManualClass
     Function Logomanualmalcikisfisyazdir(ByVal arg2 As String, ByVal printdata As String) As String
         Dim dataarray() As String = Split(arg2, "<#>")
         Dim ipadresi As String = dataarray(1)
-        Dim sirketno As String = dataarray(2)
+        Dim sqldatabase As String = dataarray(2)
         Dim sqluser As String = dataarray(3)
         Dim sqlpass As String = dataarray(4)
-        Dim logosirketno As String = dataarray(6)
-        Dim logodonemno As String = dataarray(7)
-        Dim ekbilgi As String = dataarray(8)
-        Dim logotabloonek As String = dataarray(9)
+        Dim objecttip As String = dataarray(6)
+        Dim logoveritabani As String = dataarray(7)
+        Dim logosirket As String = dataarray(8)
+        Dim logodonem As String = dataarray(9)
         Dim sqlcommandstr As String
         Dim sqlcommand As New SqlClient.SqlCommand
         Using sqlbaglan As New SqlClient.SqlConnection
@@ -209,7 +209,7 @@ Partial Public Class LogoManualClass
                             sqlcommand1.Parameters.Clear()
                             ' With no column list, the seven values bind to the table's columns in
                             ' their declared order.
-                            sqlcommand1.CommandText = "INSERT INTO " & sqlad(sirketno) & "..REPORTMOBILPRINT VALUES(@type,@termno,@repid,@fisid,@transid,@miktar,@sesref)"
+                            sqlcommand1.CommandText = "INSERT INTO " & QuoteName(sqldatabase) & "..REPORTMOBILPRINT VALUES(@type,@termno,@repid,@fisid,@transid,@miktar,@sesref)"
                             sqlcommand1.Parameters.AddWithValue("@type", type_)
                             sqlcommand1.Parameters.AddWithValue("@termno", termno)
                             sqlcommand1.Parameters.AddWithValue("@repid", repid)
@@ -256,11 +256,6 @@ Partial Public Class LogoManualClass
     Function sqltirnak(ByVal data As String)
         ' Doubles single quotes so the text can sit inside a quoted SQL literal.
         Return Replace(data, "'", "''")
-    End Function
-
-    Private Function sqlad(ByVal ad As String) As String
-        ' Doubles "]" so the name stays one bracketed identifier, e.g. a]b becomes [a]]b].
-        Return "[" & Replace(ad, "]", "]]") & "]"
     End Function
 
     Function rakamvn(ByVal rakam As String) As String

@@ -17,17 +17,17 @@ Partial Public Class LogoManualClass
         Dim Db As String = Split(arg2, "<#>")(2)
         Dim Userid As String = Split(arg2, "<#>")(3)
         Dim Pass As String = Split(arg2, "<#>")(4)
-        Dim Firma As String = Split(arg2, "<#>")(6)
-        Dim Donem As String = Split(arg2, "<#>")(7)
-        Dim LogoClassName As String = Split(arg2, "<#>")(8)
-        Dim SqlKodPage As String = Split(arg2, "<#>")(9)
+        Dim objecttip As String = Split(arg2, "<#>")(6)
+        Dim logoveritabani As String = Split(arg2, "<#>")(7)
+        Dim logosirket As String = Split(arg2, "<#>")(8)
+        Dim logodonem As String = Split(arg2, "<#>")(9)
         Dim SqlCon As New SqlCommand
         Using ConManuel As New SqlConnection
         Dim CmdManuel As New SqlCommand
         Dim MyReader As SqlDataReader
         Try
             ' No database is named in the connection string. Tables are reached through the
-            ' Db..table and Donem..table prefixes.
+            ' Db..table and logoveritabani..table prefixes.
             ConManuel.ConnectionString = "Server=" & Server & ";User ID=" & Userid & ";Password=" & Pass & ""
             ConManuel.Open()
             If ConManuel.State = ConnectionState.Open Then
@@ -263,7 +263,7 @@ Partial Public Class LogoManualClass
                 CmdManuel.Connection = ConManuel
                 ' Item-specific factors from ITMUNITA take priority, and the unit-set factors fill
                 ' in where they are NULL.
-                CmdManuel.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2  FROM " & QuoteSqlName(Donem) & ".." & QuoteSqlName(LogoClassName & "_UNITSETL") & " UNIT WITH(NOLOCK)  LEFT OUTER JOIN " & QuoteSqlName(Donem) & ".." & QuoteSqlName(LogoClassName & "_ITMUNITA") & " ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & FaturaTable.Rows(I)("LOGICALREF") & "') WHERE UNIT.LOGICALREF='" & FaturaTable.Rows(I)("BIRIMREF") & "'"
+                CmdManuel.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2  FROM " & QuoteSqlName(logoveritabani) & ".." & QuoteSqlName(logosirket & "_UNITSETL") & " UNIT WITH(NOLOCK)  LEFT OUTER JOIN " & QuoteSqlName(logoveritabani) & ".." & QuoteSqlName(logosirket & "_ITMUNITA") & " ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & FaturaTable.Rows(I)("LOGICALREF") & "') WHERE UNIT.LOGICALREF='" & FaturaTable.Rows(I)("BIRIMREF") & "'"
                 MyReader = CmdManuel.ExecuteReader
                 Do While MyReader.Read
                     birimpayda = MyReader.Item("ITMUCONVFACT1")
@@ -337,7 +337,7 @@ Partial Public Class LogoManualClass
 
                         'Seri Satırları
                         CmdManuel.Connection = ConManuel
-                        CmdManuel.CommandText = "SELECT * FROM " & QuoteSqlName(Donem) & ".." & QuoteSqlName(SqlKodPage & "_SLTRANS") & " WITH(NOLOCK) WHERE LOGICALREF='" & Seriixx(S).ToString & "'"
+                        CmdManuel.CommandText = "SELECT * FROM " & QuoteSqlName(logoveritabani) & ".." & QuoteSqlName(logodonem & "_SLTRANS") & " WITH(NOLOCK) WHERE LOGICALREF='" & Seriixx(S).ToString & "'"
                         MyReader = CmdManuel.ExecuteReader
                         Do While MyReader.Read
                             depiid = MyReader.Item("STTRANSREF")

@@ -14,10 +14,10 @@ Partial Public Class LogoManualClass
         Dim SqlServerDb As String = Split(arg2, "<#>")(2)
         Dim SqlUsername As String = Split(arg2, "<#>")(3)
         Dim SqlPassword As String = Split(arg2, "<#>")(4)
-        Dim ObjServerName As String = Split(arg2, "<#>")(6)
-        Dim ObjUsername As String = Split(arg2, "<#>")(7)
-        Dim ObjPassword As String = Split(arg2, "<#>")(8)
-        Dim ObjPort As String = Split(arg2, "<#>")(9)
+        Dim objecttip As String = Split(arg2, "<#>")(6)
+        Dim logoveritabani As String = Split(arg2, "<#>")(7)
+        Dim logosirket As String = Split(arg2, "<#>")(8)
+        Dim logodonem As String = Split(arg2, "<#>")(9)
 
         Dim SqlCommand As New SqlClient.SqlCommand
         Using SqlConnection As New SqlClient.SqlConnection
@@ -52,7 +52,7 @@ Partial Public Class LogoManualClass
         ' Stays "0" when no row matches the id. If several rows match, the last row's LFREF wins.
         Dim Object_Lfref As String = "0"
         SqlCommand.Connection = SqlConnection
-        SqlCommand.CommandText = "SELECT * FROM " & QuoteKmcfisDbName(SqlServerDb) & "..KMCFIS WHERE ID=@id"
+        SqlCommand.CommandText = "SELECT * FROM " & QuoteName(SqlServerDb) & "..KMCFIS WHERE ID=@id"
         SqlCommand.Parameters.AddWithValue("@id", If(id, ""))
         SqlDr = SqlCommand.ExecuteReader()
         While SqlDr.Read
@@ -80,7 +80,7 @@ Partial Public Class LogoManualClass
         ' leaves the record linked.
         If MyRes(0) = "ok" Then
             SqlCommand.Connection = SqlConnection
-            SqlCommand.CommandText = "UPDATE " & QuoteKmcfisDbName(SqlServerDb) & "..KMCFIS SET DRM='0',LFREF='0' WHERE ID=@id"
+            SqlCommand.CommandText = "UPDATE " & QuoteName(SqlServerDb) & "..KMCFIS SET DRM='0',LFREF='0' WHERE ID=@id"
             SqlCommand.ExecuteNonQuery()
             ObjectClas.Dispose()
             Return "ok"
@@ -94,13 +94,6 @@ Partial Public Class LogoManualClass
         ObjectClas.Dispose()
         Return "ok"
         End Using
-    End Function
-
-    ''' <summary>
-    ''' Doubling "]" keeps the name from closing the bracket early; for example, a]b becomes [a]]b].
-    ''' </summary>
-    Private Shared Function QuoteKmcfisDbName(ByVal name As String) As String
-        Return "[" & If(name, "").Replace("]", "]]") & "]"
     End Function
 
 End Class

@@ -16,17 +16,17 @@ Partial Public Class LogoManualClass
         Dim CatalogName As String = Split(arg2, "<#>")(2)
         Dim ServerUserName As String = Split(arg2, "<#>")(3)
         Dim ServerUserPass As String = Split(arg2, "<#>")(4)
-        Dim OrtakSirket As String = Split(arg2, "<#>")(6)
-        Dim UnitName As String = Split(arg2, "<#>")(7)
-        Dim PaketType As String = Split(arg2, "<#>")(8)
-        Dim CariTipKodu As String = Split(arg2, "<#>")(9)
+        Dim objecttip As String = Split(arg2, "<#>")(6)
+        Dim logoveritabani As String = Split(arg2, "<#>")(7)
+        Dim logosirket As String = Split(arg2, "<#>")(8)
+        Dim logodonem As String = Split(arg2, "<#>")(9)
         Dim comm As SqlClient.SqlCommand = New SqlClient.SqlCommand
         Using VTconn As SqlClient.SqlConnection = New SqlClient.SqlConnection
         Dim comm2 As SqlClient.SqlCommand = New SqlClient.SqlCommand
         Dim dr As SqlClient.SqlDataReader
         Try
             ' No catalog is set on the connection; every table is named as catalog..table, so
-            ' CatalogName and UnitName may be different databases on the same server.
+            ' CatalogName and logoveritabani may be different databases on the same server.
             VTconn.ConnectionString = "Server=" & ServerName & ";User ID=" & ServerUserName & ";Password=" & ServerUserPass & ""
             VTconn.Open()
             If VTconn.State = ConnectionState.Open Then
@@ -61,7 +61,7 @@ Partial Public Class LogoManualClass
         comm.Connection = VTconn
         ' A NULL quantity counts as 0, so a line with a missing or non-positive quantity stops the
         ' whole slip before anything is posted.
-        comm.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR FROM " & QuoteSqlIdentifier(CatalogName) & "..KMCTRANS WHERE FISREF=@id"
+        comm.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR FROM " & QuoteName(CatalogName) & "..KMCTRANS WHERE FISREF=@id"
         comm.Parameters.Clear()
         comm.Parameters.AddWithValue("@id", If(id, ""))
         dr = comm.ExecuteReader()
@@ -79,7 +79,7 @@ Partial Public Class LogoManualClass
 
         comm.Connection = VTconn
         ' Collects the total quantity and the line IDs of the lines that need serial/lot numbers.
-        comm.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM " & QuoteSqlIdentifier(CatalogName) & "..KMCTRANS WHERE TRACKTYPE IN(1,2) AND FISREF=@id"
+        comm.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM " & QuoteName(CatalogName) & "..KMCTRANS WHERE TRACKTYPE IN(1,2) AND FISREF=@id"
         comm.Parameters.Clear()
         comm.Parameters.AddWithValue("@id", If(id, ""))
         dr = comm.ExecuteReader()
@@ -102,7 +102,7 @@ Partial Public Class LogoManualClass
         Dim miktarserikontrol As Double = 0
 
         comm.Connection = VTconn
-        comm.CommandText = "SELECT * FROM " & QuoteSqlIdentifier(CatalogName) & "..KMCFIS WHERE ID=@id"
+        comm.CommandText = "SELECT * FROM " & QuoteName(CatalogName) & "..KMCFIS WHERE ID=@id"
         comm.Parameters.Clear()
         comm.Parameters.AddWithValue("@id", If(id, ""))
         dr = comm.ExecuteReader()
@@ -121,7 +121,7 @@ Partial Public Class LogoManualClass
         ' Sums the serial/lot quantities stored at PLACE '3' across all tracked lines.
         For g = 0 To distranslist.Count - 1
             comm.Connection = VTconn
-            comm.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM " & QuoteSqlIdentifier(CatalogName) & "..DEPOSERILOT WHERE PLACE='3' AND DTRANSREF=@dtransref"
+            comm.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM " & QuoteName(CatalogName) & "..DEPOSERILOT WHERE PLACE='3' AND DTRANSREF=@dtransref"
             comm.Parameters.Clear()
             comm.Parameters.AddWithValue("@dtransref", distranslist(g).ToString)
             dr = comm.ExecuteReader()
@@ -173,7 +173,7 @@ Partial Public Class LogoManualClass
         comm.Connection = VTconn
         ' A NULL quantity cannot reach this point, because the first check already stopped the
         ' slip.
-        comm.CommandText = "Select ITEM.ITEMREF AS LOGICALREF, ITEM.CODE AS CODE, ITEM.NAME AS NAME, ITEM.BIRIM AS BIRIM, ITEM.BIRIMREF AS BIRIMREF, ISNULL(ITEM.BSETREF,'0') AS UNITSETREF, ITEM.ID AS ID, ISNULL(ITEM.MIKTAR,'1') AS MIKTAR, ISNULL(ITEM.FIYAT,'0') AS FIYAT, ISNULL(ITEM.KDV,'0') AS KDV, ITEM.TRACKTYPE AS TRACKTYPE, ITEM.SIPREF AS SIPREF, ITEM.AMBAR AS AMBAR FROM " & QuoteSqlIdentifier(CatalogName) & "..KMCTRANS ITEM WHERE ITEM.FISREF=@id"
+        comm.CommandText = "Select ITEM.ITEMREF AS LOGICALREF, ITEM.CODE AS CODE, ITEM.NAME AS NAME, ITEM.BIRIM AS BIRIM, ITEM.BIRIMREF AS BIRIMREF, ISNULL(ITEM.BSETREF,'0') AS UNITSETREF, ITEM.ID AS ID, ISNULL(ITEM.MIKTAR,'1') AS MIKTAR, ISNULL(ITEM.FIYAT,'0') AS FIYAT, ISNULL(ITEM.KDV,'0') AS KDV, ITEM.TRACKTYPE AS TRACKTYPE, ITEM.SIPREF AS SIPREF, ITEM.AMBAR AS AMBAR FROM " & QuoteName(CatalogName) & "..KMCTRANS ITEM WHERE ITEM.FISREF=@id"
         comm.Parameters.Clear()
         comm.Parameters.AddWithValue("@id", If(id, ""))
         dr = comm.ExecuteReader()
@@ -257,7 +257,7 @@ Partial Public Class LogoManualClass
                 comm2.Connection = VTconn
                 ' An item-specific conversion factor overrides the unit set's default through
                 ' ISNULL.
-                comm2.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2  FROM " & QuoteSqlIdentifier(UnitName) & ".." & QuoteSqlIdentifier(PaketType & "_UNITSETL") & " UNIT WITH(NOLOCK)  LEFT OUTER JOIN " & QuoteSqlIdentifier(UnitName) & ".." & QuoteSqlIdentifier(PaketType & "_ITMUNITA") & " ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF=@itemref) WHERE UNIT.LOGICALREF=@birimref"
+                comm2.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2  FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logosirket & "_UNITSETL") & " UNIT WITH(NOLOCK)  LEFT OUTER JOIN " & QuoteName(logoveritabani) & ".." & QuoteName(logosirket & "_ITMUNITA") & " ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF=@itemref) WHERE UNIT.LOGICALREF=@birimref"
                 comm2.Parameters.Clear()
                 comm2.Parameters.AddWithValue("@itemref", dt_Items.Rows(a)("LOGICALREF").ToString)
                 comm2.Parameters.AddWithValue("@birimref", dt_Items.Rows(a)("BIRIMREF").ToString)
@@ -304,7 +304,7 @@ Partial Public Class LogoManualClass
                 comm.Connection = VTconn
                 ' Serial/lot rows are read for every line, whatever its TRACKTYPE; SL_DETAILS is
                 ' written only when some exist.
-                comm.CommandText = "SELECT * FROM " & QuoteSqlIdentifier(CatalogName) & "..DEPOSERILOT WHERE PLACE='3' AND DTRANSREF=@dtransref"
+                comm.CommandText = "SELECT * FROM " & QuoteName(CatalogName) & "..DEPOSERILOT WHERE PLACE='3' AND DTRANSREF=@dtransref"
                 comm.Parameters.Clear()
                 comm.Parameters.AddWithValue("@dtransref", dt_Items.Rows(a)("ID").ToString)
                 dr = comm.ExecuteReader()
@@ -330,7 +330,7 @@ Partial Public Class LogoManualClass
                         ia_sl_quantity = 0
                         serivar = serivar + 1
                         comm2.Connection = VTconn
-                        comm2.CommandText = "SELECT * FROM " & QuoteSqlIdentifier(UnitName) & ".." & QuoteSqlIdentifier(CariTipKodu & "_SLTRANS") & " WITH(NOLOCK) WHERE LOGICALREF=@logicalref"
+                        comm2.CommandText = "SELECT * FROM " & QuoteName(logoveritabani) & ".." & QuoteName(logodonem & "_SLTRANS") & " WITH(NOLOCK) WHERE LOGICALREF=@logicalref"
                         comm2.Parameters.Clear()
                         comm2.Parameters.AddWithValue("@logicalref", sllist(k).ToString)
                         dr = comm2.ExecuteReader()
@@ -350,7 +350,7 @@ Partial Public Class LogoManualClass
                         comm.Connection = VTconn
                         ' A NULL serial quantity counts as 1; if several rows match, the last one
                         ' read wins.
-                        comm.CommandText = "SELECT SERILOT,ISNULL(MIKTAR,1) AS MIKTAR FROM " & QuoteSqlIdentifier(CatalogName) & "..DEPOSERILOT WHERE PLACE='3' AND SLTRANSREF=@sltransref AND DTRANSREF=@dtransref"
+                        comm.CommandText = "SELECT SERILOT,ISNULL(MIKTAR,1) AS MIKTAR FROM " & QuoteName(CatalogName) & "..DEPOSERILOT WHERE PLACE='3' AND SLTRANSREF=@sltransref AND DTRANSREF=@dtransref"
                         comm.Parameters.Clear()
                         comm.Parameters.AddWithValue("@sltransref", sllist(k).ToString)
                         comm.Parameters.AddWithValue("@dtransref", dt_Items.Rows(a)("ID").ToString)
@@ -435,7 +435,7 @@ Partial Public Class LogoManualClass
             comm.Connection = VTconn
             ' The slip is marked as transferred only after the post succeeds, so a failed post
             ' leaves DRM unchanged.
-            comm.CommandText = "UPDATE " & QuoteSqlIdentifier(CatalogName) & "..KMCFIS SET DRM='1',LFREF=@lfref WHERE ID=@id"
+            comm.CommandText = "UPDATE " & QuoteName(CatalogName) & "..KMCFIS SET DRM='1',LFREF=@lfref WHERE ID=@id"
             comm.Parameters.Clear()
             comm.Parameters.AddWithValue("@lfref", If(sicd, ""))
             comm.Parameters.AddWithValue("@id", If(id, ""))
@@ -452,14 +452,6 @@ Partial Public Class LogoManualClass
             Return "ok"
         End If
         End Using
-    End Function
-
-    ''' <summary>
-    ''' Wraps the name in brackets and doubles any closing bracket: a]b becomes [a]b]], and Nothing
-    ''' becomes [].
-    ''' </summary>
-    Private Shared Function QuoteSqlIdentifier(ByVal name As String) As String
-        Return "[" & If(name, "").Replace("]", "]]") & "]"
     End Function
 
 End Class
