@@ -25,7 +25,7 @@ Partial Public Class LogoManualClass
         Dim firmano As String = Split(arg2, "<#>")(8)
         Dim donemno As String = Split(arg2, "<#>")(9)
 
-        Dim SqlcomutilConfig As New SqlCommand
+        Dim sqlcommMobil As New SqlCommand
         Using Sqlcon As New SqlConnection ' connection  oluştur.
         Dim sqlcomm As New SqlCommand
 
@@ -59,10 +59,10 @@ Partial Public Class LogoManualClass
         Dim kalemid As New List(Of String)
         Dim s_err As String = ""
         Dim totalmiktarkontrol As Integer = 0
-        SqlcomutilConfig.Connection = Sqlcon
-        SqlcomutilConfig.Parameters.AddWithValue("@id", If(id, ""))
-        SqlcomutilConfig.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR FROM " & sqldatabase & "..KMCTRANS WHERE TRACKTYPE IN(1,2) AND FISREF=@id"
-        objDr = SqlcomutilConfig.ExecuteReader()
+        sqlcommMobil.Connection = Sqlcon
+        sqlcommMobil.Parameters.AddWithValue("@id", If(id, ""))
+        sqlcommMobil.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR FROM " & sqldatabase & "..KMCTRANS WHERE TRACKTYPE IN(1,2) AND FISREF=@id"
+        objDr = sqlcommMobil.ExecuteReader()
         While objDr.Read
             If CDbl(objDr("MIKTAR")) <= 0 Then
                 totalmiktarkontrol = 1
@@ -83,9 +83,9 @@ Partial Public Class LogoManualClass
         Dim ambar As String = ""
         Try
 
-            SqlcomutilConfig.Connection = Sqlcon
-            SqlcomutilConfig.CommandText = "Select * FROM " & sqldatabase & "..KMCFIS WHERE ID=@id"
-            objDr = SqlcomutilConfig.ExecuteReader()
+            sqlcommMobil.Connection = Sqlcon
+            sqlcommMobil.CommandText = "Select * FROM " & sqldatabase & "..KMCFIS WHERE ID=@id"
+            objDr = sqlcommMobil.ExecuteReader()
 
             While objDr.Read
 
@@ -139,9 +139,9 @@ Partial Public Class LogoManualClass
 
         dt.Columns.Add("SIPREF", Type.GetType("System.Double")).DefaultValue = "0" ' column oluştur.
 
-        SqlcomutilConfig.Connection = Sqlcon
-        SqlcomutilConfig.CommandText = "Select * FROM " & sqldatabase & "..KMCTRANS WHERE FISREF=@id"
-        objDr = SqlcomutilConfig.ExecuteReader()
+        sqlcommMobil.Connection = Sqlcon
+        sqlcommMobil.CommandText = "Select * FROM " & sqldatabase & "..KMCTRANS WHERE FISREF=@id"
+        objDr = sqlcommMobil.ExecuteReader()
         dt.Load(objDr)
         objDr.Close()
 
@@ -159,9 +159,9 @@ Partial Public Class LogoManualClass
         dt2.Columns.Add("ITIP", Type.GetType("System.String")).DefaultValue = "" ' column oluştur.
         dt2.Columns.Add("IORN", Type.GetType("System.Double")).DefaultValue = "0" ' column oluştur.
         dt2.Columns.Add("ITUT", Type.GetType("System.Double")).DefaultValue = "0" ' column oluştur.
-        SqlcomutilConfig.Connection = Sqlcon
-        SqlcomutilConfig.CommandText = "Select * FROM " & sqldatabase & "..KMCIND WHERE FREF=@id"
-        objDr = SqlcomutilConfig.ExecuteReader()
+        sqlcommMobil.Connection = Sqlcon
+        sqlcommMobil.CommandText = "Select * FROM " & sqldatabase & "..KMCIND WHERE FREF=@id"
+        objDr = sqlcommMobil.ExecuteReader()
         dt2.Load(objDr)
         objDr.Close()
 
@@ -204,9 +204,9 @@ Partial Public Class LogoManualClass
 
         Try
 
-            SqlcomutilConfig.Connection = Sqlcon
-            SqlcomutilConfig.CommandText = "Select * FROM " & sqldatabase & "..KMCFIS WHERE ID=@id"
-            objDr = SqlcomutilConfig.ExecuteReader()
+            sqlcommMobil.Connection = Sqlcon
+            sqlcommMobil.CommandText = "Select * FROM " & sqldatabase & "..KMCFIS WHERE ID=@id"
+            objDr = sqlcommMobil.ExecuteReader()
 
             While objDr.Read
                 belgeno = objDr("BNO").ToString
@@ -583,9 +583,9 @@ Partial Public Class LogoManualClass
             miktarserilist.Clear()
             sayac = 0
 
-            SqlcomutilConfig.Connection = Sqlcon
-            SqlcomutilConfig.CommandText = "SELECT * FROM " & sqldatabase & "..DEPOSERILOT WHERE PLACE='3' AND DTRANSREF='" & dt.Rows(i)("ID") & "'"
-            objDr = SqlcomutilConfig.ExecuteReader()
+            sqlcommMobil.Connection = Sqlcon
+            sqlcommMobil.CommandText = "SELECT * FROM " & sqldatabase & "..DEPOSERILOT WHERE PLACE='3' AND DTRANSREF='" & dt.Rows(i)("ID") & "'"
+            objDr = sqlcommMobil.ExecuteReader()
             While objDr.Read
                 dataserilist.Add(objDr("SLTRANSREF"))
                 miktarserilist.Add(objDr("MIKTAR"))
@@ -758,10 +758,10 @@ Partial Public Class LogoManualClass
 
         Next
 
-        SqlcomutilConfig.Connection = Sqlcon
-        SqlcomutilConfig.CommandText = "UPDATE " & sqldatabase & "..KMCFIS SET DRM='1',LFREF='" & gidfinal & "' WHERE ID=@id"
+        sqlcommMobil.Connection = Sqlcon
+        sqlcommMobil.CommandText = "UPDATE " & sqldatabase & "..KMCFIS SET DRM='1',LFREF='" & gidfinal & "' WHERE ID=@id"
 
-        SqlcomutilConfig.ExecuteNonQuery()
+        sqlcommMobil.ExecuteNonQuery()
 
         Try
 

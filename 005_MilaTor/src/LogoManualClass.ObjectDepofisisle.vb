@@ -21,7 +21,7 @@ Partial Public Class LogoManualClass
         Dim logoveritabani As String = Split(arg2, "<#>")(7)
         Dim logosirket As String = Split(arg2, "<#>")(8)
         Dim logodonem As String = Split(arg2, "<#>")(9)
-        Dim SqlCon As New SqlCommand
+        Dim CmdMobil As New SqlCommand
         Using ConManuel As New SqlConnection
         Dim CmdManuel As New SqlCommand
         Dim MyReader As SqlDataReader
@@ -48,12 +48,12 @@ Partial Public Class LogoManualClass
             Return "error"
         End Try
         Dim ay As Integer = 0
-        SqlCon.Connection = ConManuel
-        ' @id is added once and stays on SqlCon, so every later query on SqlCon uses the same slip
+        CmdMobil.Connection = ConManuel
+        ' @id is added once and stays on CmdMobil, so every later query on CmdMobil uses the same slip
         ' id. @lfref is added next to it before the final UPDATE.
-        SqlCon.Parameters.AddWithValue("@id", id)
-        SqlCon.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR FROM " & QuoteSqlName(Db) & "..DEPOTRANS WHERE FISREF=@id"
-        MyReader = SqlCon.ExecuteReader
+        CmdMobil.Parameters.AddWithValue("@id", id)
+        CmdMobil.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR FROM " & QuoteSqlName(Db) & "..DEPOTRANS WHERE FISREF=@id"
+        MyReader = CmdMobil.ExecuteReader
         ' A NULL quantity counts as 0, so any line without a positive quantity stops the slip.
         ' This path returns the message text itself, not "error", and leaves ReceivedData unset.
         Do While MyReader.Read
@@ -73,11 +73,11 @@ Partial Public Class LogoManualClass
         Dim datalist As New List(Of String)
         Dim datalistx As New List(Of String)
         Dim slmiktarout As Double = 0
-        SqlCon.Connection = ConManuel
+        CmdMobil.Connection = ConManuel
         ' Only lines with TRACKTYPE 1 or 2 need serial/lot entries. slcontrol marks that at least
         ' one such line exists.
-        SqlCon.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM " & QuoteSqlName(Db) & "..DEPOTRANS WHERE TRACKTYPE IN(1,2) AND FISREF=@id"
-        MyReader = SqlCon.ExecuteReader
+        CmdMobil.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM " & QuoteSqlName(Db) & "..DEPOTRANS WHERE TRACKTYPE IN(1,2) AND FISREF=@id"
+        MyReader = CmdMobil.ExecuteReader
         Do While MyReader.Read
             slmiktar += MyReader.Item("MIKTAR")
             datalist.Add(MyReader.Item("ID"))
@@ -99,9 +99,9 @@ Partial Public Class LogoManualClass
         Dim TAL As String = ""
         Dim ACK As String = ""
         Dim FisNo As String = ""
-        SqlCon.Connection = ConManuel
-        SqlCon.CommandText = "SELECT * FROM " & QuoteSqlName(Db) & "..DEPOTRANSFIS WHERE ID=@id"
-        MyReader = SqlCon.ExecuteReader
+        CmdMobil.Connection = ConManuel
+        CmdMobil.CommandText = "SELECT * FROM " & QuoteSqlName(Db) & "..DEPOTRANSFIS WHERE ID=@id"
+        MyReader = CmdMobil.ExecuteReader
         ' One row is expected. If there are several, the last one wins.
         Do While MyReader.Read
             FisNo = MyReader.Item("FISNO")
@@ -119,9 +119,9 @@ Partial Public Class LogoManualClass
         MyReader.Close()
 
         For S = 0 To datalist.Count - 1
-            SqlCon.Connection = ConManuel
-            SqlCon.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM " & QuoteSqlName(Db) & "..DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & datalist(S).ToString & "'"
-            MyReader = SqlCon.ExecuteReader
+            CmdMobil.Connection = ConManuel
+            CmdMobil.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM " & QuoteSqlName(Db) & "..DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & datalist(S).ToString & "'"
+            MyReader = CmdMobil.ExecuteReader
             Do While MyReader.Read
                 slmiktaroutdu += MyReader.Item("MIKTAR")
             Loop
@@ -166,9 +166,9 @@ Partial Public Class LogoManualClass
         FaturaTableColl6.DefaultValue = "0"
         Dim FaturaTableColl14 As DataColumn = FaturaTable.Columns.Add("TRACKTYPE", System.Type.GetType("System.String"))
         FaturaTableColl14.DefaultValue = "0"
-        SqlCon.Connection = ConManuel
-        SqlCon.CommandText = "Select ITEM.ITEMREF AS LOGICALREF, ITEM.CODE AS CODE, ITEM.NAME AS NAME, ITEM.BIRIM AS BIRIM, ITEM.BIRIMREF AS BIRIMREF, ISNULL(ITEM.BSETREF,'0') AS UNITSETREF, ITEM.ID AS ID, ISNULL(ITEM.MIKTAR,'1') AS MIKTAR, ITEM.TRACKTYPE AS TRACKTYPE FROM " & QuoteSqlName(Db) & "..DEPOTRANS ITEM WHERE ITEM.FISREF=@id"
-        MyReader = SqlCon.ExecuteReader
+        CmdMobil.Connection = ConManuel
+        CmdMobil.CommandText = "Select ITEM.ITEMREF AS LOGICALREF, ITEM.CODE AS CODE, ITEM.NAME AS NAME, ITEM.BIRIM AS BIRIM, ITEM.BIRIMREF AS BIRIMREF, ISNULL(ITEM.BSETREF,'0') AS UNITSETREF, ITEM.ID AS ID, ISNULL(ITEM.MIKTAR,'1') AS MIKTAR, ITEM.TRACKTYPE AS TRACKTYPE FROM " & QuoteSqlName(Db) & "..DEPOTRANS ITEM WHERE ITEM.FISREF=@id"
+        MyReader = CmdMobil.ExecuteReader
         FaturaTable.Load(MyReader)
         MyReader.Close()
 
@@ -310,9 +310,9 @@ Partial Public Class LogoManualClass
                 ' matching the completeness check above.
                 Seriixx.Clear()
                 iclinesira = 0
-                SqlCon.Connection = ConManuel
-                SqlCon.CommandText = "SELECT * FROM " & QuoteSqlName(Db) & "..DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & FaturaTable.Rows(I)("ID") & "'"
-                MyReader = SqlCon.ExecuteReader
+                CmdMobil.Connection = ConManuel
+                CmdMobil.CommandText = "SELECT * FROM " & QuoteSqlName(Db) & "..DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & FaturaTable.Rows(I)("ID") & "'"
+                MyReader = CmdMobil.ExecuteReader
                 Do While MyReader.Read
                     Seriixx.Add(MyReader.Item("SLTRANSREF"))
                 Loop
@@ -354,9 +354,9 @@ Partial Public Class LogoManualClass
                         birimpay = 1
 
                         Dim depino As String = ""
-                        SqlCon.Connection = ConManuel
-                        SqlCon.CommandText = "SELECT SERILOT,ISNULL(MIKTAR,1) AS MIKTAR FROM " & QuoteSqlName(Db) & "..DEPOSERILOT WHERE PLACE='1' AND SLTRANSREF='" & Seriixx(S).ToString & "' AND DTRANSREF='" & FaturaTable.Rows(I)("ID") & "'"
-                        MyReader = SqlCon.ExecuteReader
+                        CmdMobil.Connection = ConManuel
+                        CmdMobil.CommandText = "SELECT SERILOT,ISNULL(MIKTAR,1) AS MIKTAR FROM " & QuoteSqlName(Db) & "..DEPOSERILOT WHERE PLACE='1' AND SLTRANSREF='" & Seriixx(S).ToString & "' AND DTRANSREF='" & FaturaTable.Rows(I)("ID") & "'"
+                        MyReader = CmdMobil.ExecuteReader
                         Do While MyReader.Read
                             depino = MyReader.Item("SERILOT")
                             ' SLTYPE "1" carries the entered quantity and SLTYPE "2" is fixed at 1
@@ -435,12 +435,12 @@ Partial Public Class LogoManualClass
             If Split(Deger(1), "|")(1) = "logicalref" Then
                 LGUID = Split(Deger(1), "|")(2)
             End If
-            SqlCon.Connection = ConManuel
-            SqlCon.Parameters.AddWithValue("@lfref", LGUID)
+            CmdMobil.Connection = ConManuel
+            CmdMobil.Parameters.AddWithValue("@lfref", LGUID)
             ' ONAY '5' marks the source slip as transferred, and LFREF keeps the reference
             ' returned by the ERP.
-            SqlCon.CommandText = "UPDATE " & QuoteSqlName(Db) & "..DEPOTRANSFIS SET ONAY='5',LFREF=@lfref WHERE ID=@id"
-            SqlCon.ExecuteNonQuery()
+            CmdMobil.CommandText = "UPDATE " & QuoteSqlName(Db) & "..DEPOTRANSFIS SET ONAY='5',LFREF=@lfref WHERE ID=@id"
+            CmdMobil.ExecuteNonQuery()
             ObClass.Dispose()
             Return "ok"
         ElseIf Deger(0) = "error" Then
