@@ -17,7 +17,6 @@ Public Class ObjectClass : Implements IDisposable
     ''' </summary>
     Public Function ObjectWrite(ByVal arg2 As String, ByVal xmlData As Byte()) As String()
         Log_Object("ObjectWrite ")
-        Dim hatametin As String = ""
         Dim SonucX(2) As String  'Gönderilecek sonuclar dizisi
         Try
 
@@ -55,9 +54,9 @@ Public Class ObjectClass : Implements IDisposable
                     End If
                 End If
             Else  'Logo'ya fiş kaydedildi ise
-                Dim hatametin2 As String = data.DataFields.FieldByName("INTERNAL_REFERENCE").Value
+                Dim kayitref As String = data.DataFields.FieldByName("INTERNAL_REFERENCE").Value
                 SonucX(0) = "ok"
-                SonucX(1) = "|logicalref|" & hatametin2 & "|"
+                SonucX(1) = "|logicalref|" & kayitref & "|"
             End If
 
         Catch
@@ -78,7 +77,6 @@ Public Class ObjectClass : Implements IDisposable
     ''' </summary>
     Public Function ObjectRemove(ByVal arg2 As String, ByVal xmlData As Byte()) As String()
         Log_Object("ObjectRemove ")
-        Dim hatametin As String = ""
         Dim SonucX(2) As String
         Dim IntRef As String = Encoding.UTF8.GetString(xmlData)
         Try
@@ -172,40 +170,39 @@ Public Class ObjectClass : Implements IDisposable
     ''' </summary>
     Public Function ObjectGetStockPrice(ByVal byteData() As Byte) As String()
 
-        Dim hatametin As String = ""
         Dim SonucX(2) As String  'Gönderilecek sonuclar dizisi
         Try
-            Dim hatametin2 As String = Encoding.UTF8.GetString(byteData)
+            Dim gelenveri As String = Encoding.UTF8.GetString(byteData)
             Dim itemTransDate As Long
             Dim itemTransTime As Long = 389757696 '23:59:59
-            Dim itemKodu As String = ""
-            Dim SlsInvFicheFiche As String = ""
-            Dim SlsInvFicheDate As Date
-            Dim SlsInvFicheTipi As String = ""
-            Dim SlsInvFicheAmount As String = ""
-            Dim FicheFicheNo As String = ""
-            Dim itemTypeCode As String = ""
+            Dim fiyattipi As String = ""
+            Dim logomalzemeref As String = ""
+            Dim tarih As Date
+            Dim ambar As String = ""
+            Dim miktar As String = ""
+            Dim birimref As String = ""
+            Dim isyeri As String = ""
 
 
             ' The payload is split on "<#>". Field 0 is ignored and fields 1 to 7 are required. A
             ' payload with fewer than eight fields throws IndexOutOfRange, which the Catch turns
             ' into {"error", "0"}.
-            itemKodu = Split(hatametin2, "<#>")(1)
-            SlsInvFicheFiche = Split(hatametin2, "<#>")(2)
+            fiyattipi = Split(gelenveri, "<#>")(1)
+            logomalzemeref = Split(gelenveri, "<#>")(2)
             ' The string-to-Date conversion, and CInt/CDbl below, use the current culture. The
             ' sender's date and decimal format must therefore match the service's locale.
-            SlsInvFicheDate = Split(hatametin2, "<#>")(3)
-            SlsInvFicheTipi = Split(hatametin2, "<#>")(4)
-            SlsInvFicheAmount = Split(hatametin2, "<#>")(5)
-            FicheFicheNo = Split(hatametin2, "<#>")(6)
-            itemTypeCode = Split(hatametin2, "<#>")(7)
+            tarih = Split(gelenveri, "<#>")(3)
+            ambar = Split(gelenveri, "<#>")(4)
+            miktar = Split(gelenveri, "<#>")(5)
+            birimref = Split(gelenveri, "<#>")(6)
+            isyeri = Split(gelenveri, "<#>")(7)
 
-            lg.PackDate(SlsInvFicheDate.Day, SlsInvFicheDate.Month, SlsInvFicheDate.Year, itemTransDate)
+            lg.PackDate(tarih.Day, tarih.Month, tarih.Year, itemTransDate)
             ' The time is fixed at 23:59:59, so the price lookup covers the whole day of the given
             ' date.
             lg.PackTime(23, 59, 59, itemTransTime)
 
-            Dim iProductPrice As String = lg.GetStockPrice(CInt(SlsInvFicheFiche), 0, itemTransDate, itemTransTime, CInt(SlsInvFicheTipi), CInt(itemKodu), CDbl(SlsInvFicheAmount), CInt(FicheFicheNo), CShort(itemTypeCode), "", "", False)
+            Dim iProductPrice As String = lg.GetStockPrice(CInt(logomalzemeref), 0, itemTransDate, itemTransTime, CInt(ambar), CInt(fiyattipi), CDbl(miktar), CInt(birimref), CShort(isyeri), "", "", False)
             ' An empty result from the price call counts as a failure, the same as an exception.
             If iProductPrice = "" Then
                 SonucX(0) = "error" : SonucX(1) = "0"
