@@ -105,9 +105,6 @@ Public Class RstConnectionClass
                 packettype = Split(receiveddata, "|")(1)
                 service = Split(receiveddata, "|")(2)
             End If
-            processname = processname
-            packettype = packettype
-            service = service
             If processname = "LogoObject" Then
                 Log_SessionControl("NewDataReceived(LogoObject): " & value.Length)
                 If packettype = LogoObjectControlType.LogoObject_GetConnection Then
