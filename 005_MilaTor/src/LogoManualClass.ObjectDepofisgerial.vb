@@ -46,7 +46,7 @@ Partial Public Class LogoManualClass
 
         ' Stays "0" when no row matches. With several rows, the last one wins.
         Dim LFREF As String = "0"
-        Dim dbQuoted As String = New SqlCommandBuilder().QuoteIdentifier(dbname)
+        Dim dbQuoted As String = QuoteName(dbname)
         myCommand.Connection = mySqlConn
         myCommand.CommandText = "SELECT * FROM " + dbQuoted + "..DEPOTRANSFIS WHERE ID=@ID"
         myCommand.Parameters.AddWithValue("@ID", id)
@@ -69,10 +69,10 @@ Partial Public Class LogoManualClass
         End If
 
         Dim Objectc As New ObjectClass
-        Dim SalesInvoice_List() As String = Objectc.ObjectRemove(Objectc.GetUnityObjects(1), System.Text.Encoding.UTF8.GetBytes(LFREF))
+        Dim Sonuc() As String = Objectc.ObjectRemove(Objectc.GetUnityObjects(1), System.Text.Encoding.UTF8.GetBytes(LFREF))
         ' The slip is marked reversed only after the ERP delete succeeds, so a failed delete keeps
         ' its reference.
-        If SalesInvoice_List(0) = "ok" Then
+        If Sonuc(0) = "ok" Then
             myCommand.Connection = mySqlConn
             ' Reuses myCommand, which still carries the @ID parameter.
             myCommand.CommandText = "UPDATE " + dbQuoted + "..DEPOTRANSFIS SET ONAY='4',LFREF='0'" + " WHERE ID=@ID"
@@ -80,9 +80,9 @@ Partial Public Class LogoManualClass
 
             Objectc.Dispose()
             Return "ok"
-        ElseIf SalesInvoice_List(0) = "error" Then
-            ReceivedData = CompressModule.CompressString(SalesInvoice_List(1))
-            Log_SqlControl("ObjectDepofisgerial ObjectWriteStr->" + SalesInvoice_List(1))
+        ElseIf Sonuc(0) = "error" Then
+            ReceivedData = CompressModule.CompressString(Sonuc(1))
+            Log_SqlControl("ObjectDepofisgerial ObjectWriteStr->" + Sonuc(1))
 
             Objectc.Dispose()
             Return "error"
