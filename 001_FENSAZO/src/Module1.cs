@@ -8,8 +8,7 @@ namespace FENSAZO
     using Strings = Microsoft.VisualBasic.Strings;
     using System.Linq;
 
-    [StandardModule]
-    internal sealed class Module1
+    internal static class Module1
     {
         public static UnityObjects.UnityApplication LogoApplication;
 
